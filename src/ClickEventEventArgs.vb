@@ -1,0 +1,3 @@
+Public Structure ClickEventEventArgs
+	Dim appTime As Date
+End Structure

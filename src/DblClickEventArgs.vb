@@ -1,0 +1,3 @@
+Public Structure DblClickEventArgs
+	Dim appTime As Date
+End Structure

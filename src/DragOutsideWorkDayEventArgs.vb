@@ -1,0 +1,3 @@
+Public Structure DragOutsideWorkDayEventArgs
+	Dim appIndex As Integer
+End Structure

@@ -1,0 +1,3 @@
+Public Structure DragOverlapEventArgs
+	Dim appIndex As Integer
+End Structure

@@ -1,0 +1,3 @@
+Public Structure EndTimeNowEventArgs
+	Dim appIndex As Integer
+End Structure

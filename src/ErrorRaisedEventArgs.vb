@@ -1,0 +1,5 @@
+Imports System.Exception
+
+Public Structure ErrorRaisedEventArgs
+	Dim ex As Exception
+End Structure

@@ -1,0 +1,4 @@
+Public Structure HighlightSelectedEventArgs
+	Dim startTime As Date
+	Dim endTime As Date
+End Structure

@@ -1,0 +1,4 @@
+Public Structure ItemChangedEventArgs
+	Dim appField As Integer
+	Dim appIndex As Integer
+End Structure

@@ -1,0 +1,3 @@
+Public Structure ItemEndTimeOutsideWorkDayEventArgs
+	Dim appIndex As Integer
+End Structure

@@ -1,0 +1,3 @@
+Public Structure ItemEndTimeOverlapEventArgs
+	Dim appIndex As Integer
+End Structure

@@ -1,0 +1,3 @@
+Public Structure ItemIconClickEventArgs
+	Dim appIndex As Integer
+End Structure

@@ -1,0 +1,3 @@
+Public Structure ItemStartTimeOutsideWorkDayEventArgs
+	Dim appIndex As Integer
+End Structure

@@ -1,0 +1,3 @@
+Public Structure ItemStartTimeOverlapEventArgs
+	Dim appIndex As Integer
+End Structure

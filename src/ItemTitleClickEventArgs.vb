@@ -1,0 +1,3 @@
+Public Structure ItemTitleClickEventArgs
+	Dim appIndex As Integer
+End Structure

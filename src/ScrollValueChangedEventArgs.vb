@@ -1,0 +1,3 @@
+Public Structure ScrollValueChangedEventArgs
+	Dim scrollValue As Integer
+End Structure

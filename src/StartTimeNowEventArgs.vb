@@ -1,0 +1,3 @@
+Public Structure StartTimeNowEventArgs
+	Dim appIndex As Integer
+End Structure

@@ -1,0 +1,3 @@
+Public Structure StretchOutsideWorkDayEventArgs
+	Dim appIndex As Integer
+End Structure

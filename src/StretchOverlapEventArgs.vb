@@ -1,0 +1,3 @@
+Public Structure StretchOverlapEventArgs
+	Dim appIndex As Integer
+End Structure

@@ -1,0 +1,4 @@
+Public Enum dvTheme
+    None = 0
+    Outlook2007 = 1
+End Enum

@@ -1,0 +1,4 @@
+Public Enum dvTimeSystem
+	Hour24 = 0
+	Hour12 = 1
+End Enum

@@ -1,0 +1,4 @@
+Public Enum dvTitleBorderStyle
+	None = 0
+	FixedSingle = 1
+End Enum
