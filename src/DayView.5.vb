@@ -95,7 +95,7 @@ Partial Public Class DayView
             If bProceed Then
                 arrAppointments.Item(appIndex).ItemEndTime = param0
                 Dim args As New ItemChangedEventArgs
-                args.appField = ItemChangedEventArgs_Field.ItemEndTime
+                args.appField = ChangedPart.EndTime
                 args.appIndex = appIndex
             End If
         End If
@@ -165,7 +165,7 @@ Partial Public Class DayView
             If bProceed Then
                 arrAppointments.Item(appIndex).ItemStartTime = param0
                 Dim args As New ItemChangedEventArgs
-                args.appField = ItemChangedEventArgs_Field.ItemStartTime
+                args.appField = ChangedPart.StartTime
                 args.appIndex = appIndex
             End If
         End If

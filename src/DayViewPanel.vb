@@ -164,7 +164,7 @@ Friend Class DayViewPanel
             ' 15-minute ticks give 40 lines.
             Dim intPanHeight As Integer
             Select Case objDayView.MarkersTick
-                Case MarkerTimeSnapSize.ap1Minutes
+                Case MarkerTimeSnapSize.ap1Minute
                     intPanHeight = (objDayView.VisibleHoursCount) * 60
                 Case MarkerTimeSnapSize.ap5Minutes
                     intPanHeight = (objDayView.VisibleHoursCount) * 12
@@ -227,7 +227,7 @@ Friend Class DayViewPanel
                         End If
 
                         Select Case objDayView.MarkersTick
-                            Case MarkerTimeSnapSize.ap1Minutes, MarkerTimeSnapSize.ap5Minutes, MarkerTimeSnapSize.ap15Minutes
+                            Case MarkerTimeSnapSize.ap1Minute, MarkerTimeSnapSize.ap5Minutes, MarkerTimeSnapSize.ap15Minutes
                                 If (i + 1) * CInt(objDayView.MarkersTick) / 15 = Truncate((i + 1) * CInt(objDayView.MarkersTick) / 15) Then
                                     intTop = CInt(Truncate((i + 1) * CInt(objDayView.MarkersTick) / 15) * iMinutesStep)
                                 Else

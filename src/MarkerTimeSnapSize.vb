@@ -1,4 +1,5 @@
 Public Enum MarkerTimeSnapSize
+	ap1Minute = 1
 	ap5Minutes = 5
 	ap10Minutes = 10
 	ap15Minutes = 15
