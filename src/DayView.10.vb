@@ -306,14 +306,9 @@ Partial Public Class DayView
         ' DayViewHeight2 of 480 holds 40 of them, leaving 56. That 56 is then scaled by 15 divided
         ' by the integer value of MarkersTick, so a MarkersTick that converts to 15 gives Maximum
         ' 56.
-        VScrollBar1.Maximum = (Fix(VisibleHoursCount * 60 / 15) - Fix(DayViewHeight2 / minuteSnap)) * 15 / Convert.ToInt32(MarkersTick)
         ' A negative result means every visible hour already fits in the panel, so the bar is
         ' pinned to a single position at zero.
-        If VScrollBar1.Maximum < 0 Then
-            VScrollBar1.Maximum = 0
-            VScrollBar1.Minimum = 0
-            VScrollBar1.Value = 0
-        End If
+        VScrollBar1.Maximum = Math.Max(0, (Fix(VisibleHoursCount * 60 / 15) - Fix(DayViewHeight2 / minuteSnap)) * 15 / Convert.ToInt32(MarkersTick))
         ' Clamp the stored position into the new range before assigning it, because
         ' ScrollBar.Value throws ArgumentOutOfRangeException outside Minimum..Maximum. The stored
         ' value is also corrected so that later reads agree with the bar.

@@ -381,14 +381,6 @@ Partial Public Class DayView
     Description("Returns or sets which hour is displayed topmost within the DayView object")> _
     Public Property ScrollValue() As Integer
         Get
-            ' This getter has a side effect: it pushes the stored value back into VScrollBar1
-            ' whenever the two differ. The assignment is not guarded. If iScrollValue lies outside
-            ' the bar's current Minimum..Maximum, the scroll bar throws, and the exception goes to
-            ' whoever reads the property.
-            If Me.VScrollBar1.Value <> Me.iScrollValue Then
-                Me.VScrollBar1.Value = iScrollValue
-            End If
-
             Return iScrollValue
         End Get
 

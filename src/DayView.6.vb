@@ -188,13 +188,8 @@ Partial Public Class DayView
             ' that fit in DayViewHeight2, then convert back to rows. Example: 24 hours with
             ' 30-minute markers is 48 rows, or 96 quarters; a 10-pixel quarter and a 400-pixel
             ' view show 40, so the maximum is (96-40)*15/30 = 28.
-            VScrollBar1.Maximum = CInt(Math.Truncate(((Math.Truncate(TempHourHeight * CInt(MarkersTick) / 15) - Math.Truncate(DayViewHeight2 / TempUnitCount)) * 15) / CInt(MarkersTick)))
             ' A negative maximum means every visible hour fits, so the bar is pinned at 0.
-            If VScrollBar1.Maximum < 0 Then
-                VScrollBar1.Maximum = 0
-                VScrollBar1.Minimum = 0
-                VScrollBar1.Value = 0
-            End If
+            VScrollBar1.Maximum = Math.Max(0, CInt(Math.Truncate(((Math.Truncate(TempHourHeight * CInt(MarkersTick) / 15) - Math.Truncate(DayViewHeight2 / TempUnitCount)) * 15) / CInt(MarkersTick))))
 
             ' The stored scroll value is clamped to the new range, and the bar is redrawn at the
             ' clamped position.

@@ -158,16 +158,16 @@ Partial Public Class DayView
     End Sub
     Private Sub VScrollBar1_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles VScrollBar1.ValueChanged
         Try
+            iScrollValue = VScrollBar1.Value
             RefreshAppointmentsBar()
             Dim eve As New ScrollValueChangedEventArgs
             eve.scrollValue = VScrollBar1.Value
-            iScrollValue = VScrollBar1.Value
             RaiseEvent ScrollValueChanged(Me, eve)
         Catch ex As Exception
             RaiseErrorEvent(ex)
         End Try
     End Sub
-    Private Sub DayView_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DayView_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         Try
             ' The scroll value counts marker ticks. For example, 24 visible hours with 15-minute
             ' markers gives 24*60/15 = 96 ticks, and 30-minute markers give 48.
@@ -179,13 +179,8 @@ Partial Public Class DayView
             ' visible height, converted back to marker ticks. With 96 quarters and a 400-pixel
             ' area (40 quarters) it is 56 for 15-minute markers, or (96-40)*15/30 = 28 for
             ' 30-minute markers.
-            VScrollBar1.Maximum = System.Math.Truncate((System.Math.Truncate(maxTotalTicks * CInt(MarkersTick) / 15) - System.Math.Truncate(DayViewHeight2 / tickHeight)) * 15 / CInt(MarkersTick))
             ' When the whole day fits, the scroll range collapses to zero.
-            If VScrollBar1.Maximum < 0 Then
-                VScrollBar1.Maximum = 0
-                VScrollBar1.Minimum = 0
-                VScrollBar1.Value = 0
-            End If
+            VScrollBar1.Maximum = System.Math.Max(0, System.Math.Truncate((System.Math.Truncate(maxTotalTicks * CInt(MarkersTick) / 15) - System.Math.Truncate(DayViewHeight2 / tickHeight)) * 15 / CInt(MarkersTick)))
             ' The stored value is clamped before it is assigned because setting Value outside
             ' Minimum..Maximum throws ArgumentOutOfRangeException.
             If iScrollValue > VScrollBar1.Maximum Then
@@ -210,7 +205,7 @@ Partial Public Class DayView
             RaiseErrorEvent(ex)
         End Try
     End Sub
-    Private Sub DayView_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DayView_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If Me.SCode <> "" And Me.NCode <> "" Then
             If kGen.KeyGen(Me.NCode, Me.SoftwareKey, 1) = SCode Then
                 Me.pRegistered = True

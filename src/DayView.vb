@@ -147,6 +147,202 @@ Partial Public Class DayView
 
 #End Region
 
+    Public Sub New()
+        MyBase.New()
+
+        ' Read while InitializeComponent sizes the panels: resizing DayViewPanel2 recomputes the
+        ' scroll range from the hour height and the marker tick, and paints the time bar.
+        iHourHeight = 40
+        tssMarkersTick = TimeSnapSize.ap15Minutes
+        dvtsTimeFormat = dvTimeSystem.Hour24
+        arrHourCaption = New List(Of String)
+        For iHour As Integer = 0 To 23
+            arrHourCaption.Add(iHour.ToString("00"))
+        Next
+        fntTimeBarHourFont = New Font("Microsoft Sans Serif", 12.0!)
+        fntTimeBarMinuteFont = New Font("Microsoft Sans Serif", 8.25!)
+        fntItemFont = New Font("Microsoft Sans Serif", 8.25!)
+        fntItemTitleFont = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Bold)
+        fntTitleBarFont = New Font("Microsoft Sans Serif", 9.75!)
+
+        ' General
+        dDayViewDate = Date.Today
+        sDayViewTitle = ""
+        dVisibleHoursMin = 0
+        dVisibleHoursMax = 23
+        bCheckDate = True
+        iMaxAppointments = 100
+        iSelectItem = -1
+        tssTimeSnap = TimeSnapSize.ap15Minutes
+        bAllowItemDrag = True
+        bAllowItemStretch = True
+        bIsNeedToSnapWhileDragging = True
+        bIconsVisible = True
+        bToolTipEnabled = True
+        bIsTitleNotRefreshed = True
+
+        ' Control
+        colBackColor = Color.White
+        bAllDayVisible = True
+        colAllDayAppointmentBackColor = Color.Gainsboro
+        dvbsAllDayBorderStyle = dvTitleBorderStyle.FixedSingle
+        colAllDayBorderColor = Color.Gray
+        dvbsBorderStyle = dvTitleBorderStyle.FixedSingle
+        colBorderDefaultColor = Color.Gray
+        colBorderTodayColor = Color.Orange
+        bHighlightVisible = True
+        colHighlightColor = Color.LightSteelBlue
+        bScrollBarVisible = True
+        bWorkDayVisible = True
+        colWorkDayColor = Color.LightYellow
+        dWorkDayStartTime = Date.MinValue.AddHours(8)
+        dWorkDayEndTime = Date.MinValue.AddHours(17)
+        bLunchBreakVisible = True
+        colLunchBreakColor = Color.PapayaWhip
+        dLunchBreakStartTime = Date.MinValue.AddHours(12)
+        dLunchBreakEndTime = Date.MinValue.AddHours(13)
+        bWeekendDayVisible = True
+        colWeekendDayColor = Color.WhiteSmoke
+        bMarkersVisible = True
+        colMarkersColor = Color.Gainsboro
+        colMarkersForHourColor = Color.Silver
+
+        ' Appointments
+        colAppDefaultBackColor = Color.White
+        colAppDefaultBackColor2 = Color.LightSteelBlue
+        colAppDefaultForeColor = Color.Black
+        colAppDefaultTitleBackColor = Color.LightSteelBlue
+        colAppDefaultTitleForeColor = Color.Black
+        colAppDefaultDraggingBackColor = Color.LightGray
+        colAppDefaultSelectedBackColor = Color.LightBlue
+        colAppDefaultSelectedBackColor2 = Color.SteelBlue
+        colAppAllDayBackColor = Color.LightGoldenrodYellow
+        colAppAllDayBackColor2 = Color.Khaki
+        colAppAllDayForeColor = Color.Black
+        colAppDefaultBorderColor = Color.Gray
+        colAppSelectedBorderColor = Color.Black
+        colShadowColor = Color.Gray
+
+        ' Time bar
+        bTimeBarVisible = True
+        iTimeBarWidth = 50
+        colTimeBarBackColor = Color.WhiteSmoke
+        colTimeBarHourColor = Color.Black
+        colTimeBar0030Color = Color.Gray
+        bTimeBar00LinesVisible = True
+        bTimeBar30LinesVisible = True
+        bTimeBar30sVisible = True
+        dvbsTimeBarBorderStyle = dvTitleBorderStyle.FixedSingle
+        colTimeBarBorderColor = Color.Gray
+
+        ' Title
+        bTitleVisible = True
+        dvtbsTitleBorderStyle = dvTitleBorderStyle.FixedSingle
+        dvtaTitleAppearance = dvTitleAppearance.Flat
+        colTitleBarForeColor = Color.Black
+        colTitleBarBackColor = Color.Gainsboro
+        colTitleDefaultColor1 = Color.Gainsboro
+        colTitleDefaultColor2 = Color.Silver
+        colTitleTodayColor1 = Color.Moccasin
+        colTitleTodayColor2 = Color.Orange
+
+        ' Every data field starts unmapped.
+        iItemFieldBackColor = 9999
+        iItemFieldBackColor2 = 9999
+        iItemFieldSelectedBackColor = 9999
+        iItemFieldSelectedBackColor2 = 9999
+        iItemFieldCategory = 9999
+        iItemFieldClass = 9999
+        iItemFieldDate = 9999
+        iItemFieldDTStamp = 9999
+        iItemFieldEndTime = 9999
+        iItemFieldForeColor = 9999
+        iItemFieldIconPath = 9999
+        iItemFieldIsAllDayApp = 9999
+        iItemFieldLocation = 9999
+        iItemFieldOrganizer = 9999
+        iItemFieldPriority = 9999
+        iItemFieldSequence = 9999
+        iItemFieldStartTime = 9999
+        iItemFieldTag = 9999
+        iItemFieldText = 9999
+        iItemFieldTitle = 9999
+        iItemFieldTitleBackColor = 9999
+        iItemFieldTitleForeColor = 9999
+        iItemFieldTitleString = 9999
+        iItemFieldTrans = 9999
+        iItemFieldUID = 9999
+        iItemFieldBorderColor = 9999
+        iItemFieldToolTip = 9999
+
+        ' Theme presets, one entry per dvTheme above None: index 0 is Outlook2007.
+        arrAllDayAppointmentBackColor = New Color() {Color.FromArgb(193, 210, 238)}
+        arrAllDayBorderColor = New Color() {Color.FromArgb(141, 174, 217)}
+        arrAllDayBorderStyle = New dvTitleBorderStyle() {dvTitleBorderStyle.FixedSingle}
+        arrAllDayVisible = New Boolean() {True}
+        arrBackColor = New Color() {Color.FromArgb(230, 237, 247)}
+        arrBorderDefaultColor = New Color() {Color.FromArgb(141, 174, 217)}
+        arrBorderStyle = New dvTitleBorderStyle() {dvTitleBorderStyle.FixedSingle}
+        arrBorderTodayColor = New Color() {Color.FromArgb(235, 137, 0)}
+        arrDayViewTitle = New String() {""}
+        arrHighlightColor = New Color() {Color.FromArgb(181, 204, 237)}
+        arrLunchBreakColor = New Color() {Color.FromArgb(242, 246, 252)}
+        arrMarkersHourTickColor = New Color() {Color.FromArgb(165, 191, 225)}
+        arrMarkersTickColor = New Color() {Color.FromArgb(213, 225, 241)}
+        arrMarkersVisible = New Boolean() {True}
+        arrMarkersTick = New TimeSnapSize() {TimeSnapSize.ap30Minutes}
+        arrWeekendDayColor = New Color() {Color.FromArgb(230, 237, 247)}
+        arrWeekendDayVisible = New Boolean() {True}
+        arrWorkDayColor = New Color() {Color.White}
+        arrWorkDayVisible = New Boolean() {True}
+
+        arrAppDefaultAllDayBackColor = New Color() {Color.White}
+        arrAppDefaultAllDayBackColor2 = New Color() {Color.FromArgb(210, 224, 245)}
+        arrAppDefaultAllDayForeColor = New Color() {Color.Black}
+        arrAppDefaultBackColor = New Color() {Color.White}
+        arrAppDefaultBackColor2 = New Color() {Color.FromArgb(197, 215, 241)}
+        arrAppDefaultBorderColor = New Color() {Color.FromArgb(93, 140, 201)}
+        arrAppDefaultForeColor = New Color() {Color.Black}
+        arrAppDefaultTitleForeColor = New Color() {Color.FromArgb(21, 66, 139)}
+        arrAppSelectedBorderColor = New Color() {Color.Black}
+        arrShadowColor = New Color() {Color.FromArgb(120, 140, 170)}
+        arrAppDefaultDraggingBackColor = New Color() {Color.FromArgb(230, 237, 247)}
+        arrAppDefaultSelectedBackColor = New Color() {Color.FromArgb(255, 231, 162)}
+        arrAppDefaultSelectedBackColor2 = New Color() {Color.FromArgb(255, 200, 100)}
+
+        arrTitleBarForeColor = New Color() {Color.FromArgb(21, 66, 139)}
+        arrTitleBorderStyle = New dvTitleBorderStyle() {dvTitleBorderStyle.FixedSingle}
+        arrTitleVisible = New Boolean() {True}
+        arrTitleBarFont = New Font() {New Font("Microsoft Sans Serif", 11.25!, FontStyle.Bold)}
+        arrTitleDefaultColor1 = New Color() {Color.FromArgb(227, 239, 255)}
+        arrTitleDefaultColor2 = New Color() {Color.FromArgb(175, 210, 255)}
+        arrTitleTodayColor1 = New Color() {Color.FromArgb(255, 237, 180)}
+        arrTitleTodayColor2 = New Color() {Color.FromArgb(255, 200, 100)}
+        arrTitleAppearance = New dvTitleAppearance() {dvTitleAppearance.Flat}
+        arrTitleBarBackColor = New Color() {Color.FromArgb(227, 239, 255)}
+
+        arrTimeBar0030Color = New Color() {Color.FromArgb(101, 147, 207)}
+        arrTimeBar00LinesVisible = New Boolean() {True}
+        arrTimeBar00sVisible = New Boolean() {False}
+        arrTimeBar30LinesVisible = New Boolean() {True}
+        arrTimeBar30sVisible = New Boolean() {False}
+        arrTimeBarBackColor = New Color() {Color.FromArgb(227, 239, 255)}
+        arrTimeBarHourColor = New Color() {Color.FromArgb(101, 147, 207)}
+        arrTimeBarImage = New Image() {Nothing}
+        arrTimeBarImageStretch = New Boolean() {False}
+        arrTimeBarVisible = New Boolean() {True}
+        arrTimeBarWidth = New Integer() {50}
+        arrTimeBarMinuteFont = New Font() {New Font("Microsoft Sans Serif", 8.25!)}
+        arrTimeBarHourFont = New Font() {New Font("Microsoft Sans Serif", 14.25!)}
+        arrTimeBarBorderStyle = New dvTitleBorderStyle() {dvTitleBorderStyle.FixedSingle}
+        arrTimeBarBorderColor = New Color() {Color.FromArgb(141, 174, 217)}
+
+        InitializeComponent()
+
+        DayViewPanel1.objDayView = Me
+        DayViewPanel2.objDayView = Me
+    End Sub
+
     ''' <summary>
     ''' WithEvents lets Handles clauses bind to these fields; assigning a new instance to one moves
     ''' the handlers to it.
@@ -210,8 +406,7 @@ Partial Public Class DayView
     ''' </summary>
     Private input As String()
     ''' <summary>
-    ''' Nothing until a list is created; calling members on it before then throws
-    ''' NullReferenceException.
+    ''' The 24 hour captions, filled in New.
     ''' </summary>
     Private arrHourCaption As List(Of String)
     Private iHourHeight As Integer
@@ -224,8 +419,7 @@ Partial Public Class DayView
     Private daItemDataSourceAdapter As System.Data.Common.DataAdapter
     Private sItemDataSourceDisplayMember As String
     ''' <summary>
-    ''' Every iItemField* index starts at 0 until set, which cannot be told apart from a deliberate
-    ''' choice of the first position.
+    ''' Every iItemField* index starts at 9999, which marks the field as unmapped.
     ''' </summary>
     Private iItemFieldBackColor As Integer
     Private iItemFieldBackColor2 As Integer
@@ -336,7 +530,7 @@ Partial Public Class DayView
     Private bToolTipEnabled As Boolean
     Private iItemFieldToolTip As Integer
     ''' <summary>
-    ''' Nothing until a list is created, as with arrHourCaption.
+    ''' Nothing until a list is created.
     ''' </summary>
     Private arrAppointments As List(Of Appointment)
     Private SCode As String
@@ -353,8 +547,8 @@ Partial Public Class DayView
     Private bIsMouseLeftControl As Boolean
     Private bIsAllDayHeightChangedBlocked As Boolean
     ''' <summary>
-    ''' Each arr* field is declared without a size and stays Nothing until an array is assigned, so
-    ''' indexing one before then throws NullReferenceException.
+    ''' The theme presets, filled in New: each arr* field holds one entry per dvTheme above None, read
+    ''' at index theme - 1.
     ''' </summary>
     Private arrAppDefaultAllDayBackColor As System.Drawing.Color()
     Private arrAppDefaultAllDayBackColor2 As System.Drawing.Color()

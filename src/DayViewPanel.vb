@@ -148,6 +148,8 @@ Friend Class DayViewPanel
                 While dblMinuteHeight * CInt(objDayView.MarkersTick) < 6 _
                     And objDayView.MarkersTick <> MarkerTimeSnapSize.ap60Minutes
                     Select Case objDayView.MarkersTick
+                        Case MarkerTimeSnapSize.ap1Minute
+                            objDayView.MarkersTick = MarkerTimeSnapSize.ap5Minutes
                         Case MarkerTimeSnapSize.ap5Minutes
                             objDayView.MarkersTick = MarkerTimeSnapSize.ap10Minutes
                         Case MarkerTimeSnapSize.ap10Minutes
