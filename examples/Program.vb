@@ -50,14 +50,14 @@ Module Program
         view.Dock = DockStyle.Fill
         frm.Controls.Add(view)
 
-        ' Form.Activated is not raised under mono, so the first DesignerForm, which is meant to
-        ' close itself on activation, is closed here.
+        ' Form.Activated is not raised under mono, so the first DesignerForm, the one that is
+        ' meant to close itself on activation (isNeedToClose), is closed here.
         Dim watcher As New Timer
         watcher.Interval = 200
         AddHandler watcher.Tick, Sub()
                                      For Each openForm As Form In Application.OpenForms
-                                         If openForm.GetType().Name = "DesignerForm" Then
-                                             watcher.Stop()
+                                         Dim needToClose As Reflection.FieldInfo = openForm.GetType().GetField("isNeedToClose", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                                         If needToClose IsNot Nothing AndAlso needToClose.GetValue(openForm) Then
                                              openForm.Close()
                                              Exit For
                                          End If

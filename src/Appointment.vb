@@ -176,8 +176,11 @@ Public Class Appointment
         Set(ByVal Value As Date)
             ' Date Nothing is Date.MinValue, the unset state, so the first assignment raises
             ' nothing, and neither does assigning the same value again. During a drag the change
-            ' is only flagged, and the IsDragging setter reports it once on drop.
-            If Date.Compare(dItemEndTime, Nothing) <> 0 And Date.Compare(dItemEndTime, Value) <> 0 Then
+            ' is only flagged, and the IsDragging setter reports it once on drop. The new value is
+            ' stored first, so a handler reads it.
+            Dim dOldEndTime As Date = dItemEndTime
+            dItemEndTime = Value
+            If Date.Compare(dOldEndTime, Nothing) <> 0 And Date.Compare(dOldEndTime, Value) <> 0 Then
                 ' Reised event only if old value was not MinValue and not initializing values class
                 If IsDragging = False Then
                     ' not draging fire event
@@ -186,8 +189,6 @@ Public Class Appointment
                     bIsTimeWasChanged = True
                 End If
             End If
-            ' The new value is stored whether or not an event was raised or flagged.
-            dItemEndTime = Value
         End Set
     End Property
 
@@ -304,7 +305,9 @@ Public Class Appointment
         Set(ByVal Value As Date)
             ' Same rule as ItemEndTime: no event for the first assignment or an unchanged value,
             ' and only a flag while dragging.
-            If Date.Compare(dItemStartTime, Nothing) <> 0 And Date.Compare(dItemStartTime, Value) <> 0 Then
+            Dim dOldStartTime As Date = dItemStartTime
+            dItemStartTime = Value
+            If Date.Compare(dOldStartTime, Nothing) <> 0 And Date.Compare(dOldStartTime, Value) <> 0 Then
                 ' Reised event only if old value was not MinValue and not initializing values class
                 If IsDragging = False Then
                     DayViewParent.RaiseItemChangedEvent(Me, ChangedPart.StartTime)
@@ -312,7 +315,6 @@ Public Class Appointment
                     bIsTimeWasChanged = True
                 End If
             End If
-            dItemStartTime = Value
         End Set
     End Property
 
@@ -925,35 +927,39 @@ Public Class Appointment
     End Sub
 
     Public Function GetDataPresent(ByVal format As System.Type) As Boolean Implements System.Windows.Forms.IDataObject.GetDataPresent
-
+        Return GetDataPresent(format.Name)
     End Function
 
     Public Function GetDataPresent(ByVal format As String) As Boolean Implements System.Windows.Forms.IDataObject.GetDataPresent
-
+        ' A dragged appointment carries itself under the one format "Appointment".
+        Return format = "Appointment"
     End Function
 
     Public Function GetDataPresent(ByVal format As String, ByVal autoConvert As Boolean) As Boolean Implements System.Windows.Forms.IDataObject.GetDataPresent
-
+        Return GetDataPresent(format)
     End Function
 
     Public Function GetData(ByVal format As String) As Object Implements System.Windows.Forms.IDataObject.GetData
-
+        If GetDataPresent(format) Then
+            Return Me
+        End If
+        Return Nothing
     End Function
 
     Public Function GetData(ByVal format As System.Type) As Object Implements System.Windows.Forms.IDataObject.GetData
-
+        Return GetData(format.Name)
     End Function
 
     Public Function GetData(ByVal format As String, ByVal autoConvert As Boolean) As Object Implements System.Windows.Forms.IDataObject.GetData
-
+        Return GetData(format)
     End Function
 
     Public Function GetFormats() As String() Implements System.Windows.Forms.IDataObject.GetFormats
-
+        Return New String() {"Appointment"}
     End Function
 
     Public Function GetFormats(ByVal autoConvert As Boolean) As String() Implements System.Windows.Forms.IDataObject.GetFormats
-
+        Return GetFormats()
     End Function
 
 

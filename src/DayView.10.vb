@@ -271,13 +271,13 @@ Partial Public Class DayView
 			' "Or" evaluates both sides; the loop ends either at the end of the list or once a
 			' match has set bIsObjectFound.
 			Do Until i >= arrAppointments.Count() Or bIsObjectFound = True
-                If arrAppointments(i).ItemDate.Date = System.DateTime.Now.Date And arrAppointments(i).ItemEndTime.TimeOfDay.Minutes = System.DateTime.Now.TimeOfDay.Minutes Then
+                If arrAppointments(i).ItemDate.Date = System.DateTime.Now.Date And arrAppointments(i).ItemEndTime.Hour = System.DateTime.Now.Hour And arrAppointments(i).ItemEndTime.Minute = System.DateTime.Now.Minute Then
 					bIsObjectFound = True
                     Dim eArg As New EndTimeNowEventArgs
                     eArg.appIndex = i
 					RaiseEvent EndTimeNow(Me, eArg)
 				End If
-                If arrAppointments(i).ItemDate.Date = System.DateTime.Now.Date And arrAppointments(i).ItemStartTime.TimeOfDay.Minutes = System.DateTime.Now.TimeOfDay.Minutes Then
+                If arrAppointments(i).ItemDate.Date = System.DateTime.Now.Date And arrAppointments(i).ItemStartTime.Hour = System.DateTime.Now.Hour And arrAppointments(i).ItemStartTime.Minute = System.DateTime.Now.Minute Then
 					bIsObjectFound = True
                     Dim eArg As New StartTimeNowEventArgs
                     eArg.appIndex = i

@@ -464,9 +464,10 @@ Partial Public Class DayView
     End Function
 
     Public Shadows Function DataRefresh()
-        ' Clear runs even when no data source is set or data is disabled, so the view is emptied
-        ' either way.
-        Clear()
+        ' The view is emptied even when no data source is set or data is disabled. Unlike Clear,
+        ' this leaves the bound rows in the table, since they are read again below.
+        arrAppointments = Nothing
+        iSelectItem = -1
         ' The plain And evaluates both operands.
         If Not Me.ItemDataSource Is Nothing And ItemDataEnabled Then
             Try

@@ -1599,7 +1599,7 @@ Friend Class DayViewPanel
 
             'Whole panel click
             Dim iResultDate As Date = RecalcTimeByPosition(Me.PointToClient(MousePosition).Y, objDayView.DayViewDate)
-            objDayView.RaiseClickEvent(iResultDate)
+            objDayView.RaiseDblClickEvent(iResultDate)
         Else
             objDayView.RaiseItemDblClickEvent(objAppointmentToDrag)
         End If
