@@ -238,10 +238,10 @@ Partial Public Class DayView
 				If bIsCloneable = True And Pi2.CanRead = True And Pi2.CanWrite = True Then
 					' A property that fails to copy is skipped, so one bad property does not abort
 					' the whole clone. This includes a property that exists only on a derived
-					' type, where GetProperty finds nothing on the new DayView.
+					' type, which cannot be set on the new DayView.
 					Try
 						Dim val As Object = Pi2.GetValue(Me, Nothing)
-						objDV.GetType.GetProperty(Pi2.Name).SetValue(objDV, val, Nothing)
+						Pi2.SetValue(objDV, val, Nothing)
 					Catch
 					End Try
 				End If

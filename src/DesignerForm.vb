@@ -128,7 +128,7 @@ Friend Class DesignerForm
                     ' A property whose setter throws is skipped, so the remaining properties are
                     ' still restored.
                     Try
-                        Me.objDayView.GetType().GetProperty(_CurrentProperty.Name).SetValue(Me.objDayView, _CurrentProperty.GetValue(Me.objDayViewBackup, Nothing), Nothing)
+                        _CurrentProperty.SetValue(Me.objDayView, _CurrentProperty.GetValue(Me.objDayViewBackup, Nothing), Nothing)
                     Catch
                     End Try
                 End If

@@ -73,13 +73,13 @@ Friend Class DesignerPanelDayViewTitleSettings
                 Case "pbTitleBarForeColor"
                     _ObjDayView.TitleBarForeColor = pb.BackColor
                 Case "pbTitleDefaultColors1"
-                    _ObjDayView.TitleBarDefaultColors(0) = pb.BackColor
+                    _ObjDayView.TitleBarDefaultColors = New Color() {pb.BackColor, _ObjDayView.TitleBarDefaultColors(1)}
                 Case "pbTitleDefaultColors2"
-                    _ObjDayView.TitleBarDefaultColors(1) = pb.BackColor
+                    _ObjDayView.TitleBarDefaultColors = New Color() {_ObjDayView.TitleBarDefaultColors(0), pb.BackColor}
                 Case "pbTitleTodayColors1"
-                    _ObjDayView.TitleBarTodayColors(0) = pb.BackColor
+                    _ObjDayView.TitleBarTodayColors = New Color() {pb.BackColor, _ObjDayView.TitleBarTodayColors(1)}
                 Case "pbTitleTodayColors2"
-                    _ObjDayView.TitleBarTodayColors(1) = pb.BackColor
+                    _ObjDayView.TitleBarTodayColors = New Color() {_ObjDayView.TitleBarTodayColors(0), pb.BackColor}
             End Select
         End If
     End Sub
