@@ -1861,6 +1861,7 @@ Friend Class DayViewPanel
 
 
             If objAppointment.IsDragging = True Then
+                drgevent.Effect = DragDropEffects.Move
 
                 Dim objNewDragEventarg As DragEventArgs = New DragEventArgs(objAppointment, drgevent.KeyState, drgevent.X, drgevent.Y, drgevent.AllowedEffect, drgevent.Effect)
                 objDayView.RaiseDragOverEvent(objNewDragEventarg, Utils.AreaCodes.DayViewPanel1)

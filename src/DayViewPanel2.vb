@@ -843,6 +843,7 @@ Partial Friend Class DayViewPanel2
         If Not objAppointment Is Nothing Then
             Dim posy As Integer = Me.PointToClient(MousePosition).Y
             If objAppointment.IsDragging Then
+                drgevent.Effect = DragDropEffects.Move
                 ' Appointment lookup order: the drag data format "Appointment", then any item
                 ' in this view flagged IsDragging, then the appointment that OnMouseDown
                 ' placed in the clipboard.

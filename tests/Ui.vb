@@ -124,8 +124,11 @@ Public Module Ui
 
     ''' <summary>Presses the left button at (x1, y1) of c1 and releases it at (x2, y2) of c2.</summary>
     Public Sub Drag(ByVal c1 As Control, ByVal x1 As Integer, ByVal y1 As Integer, ByVal c2 As Control, ByVal x2 As Integer, ByVal y2 As Integer)
+        ' Each step waits, so that a drag started over the target can take its own motions
+        ' before the button is released.
         Xdo(MoveTo(c1, x1, y1) & "mousedown 1 sleep 0.2 " & MoveTo(c1, x1, y1 + 4) & MoveTo(c1, x1, y1 + 8) & _
-            MoveTo(c2, (x1 + x2) \ 2, (y1 + y2) \ 2) & MoveTo(c2, x2, y2) & "sleep 0.2 " & MoveTo(c2, x2, y2 + 1) & "mouseup 1")
+            MoveTo(c2, (x1 + x2) \ 2, (y1 + y2) \ 2) & "sleep 0.3 " & MoveTo(c2, x2, y2 - 2) & "sleep 0.3 " & _
+            MoveTo(c2, x2, y2) & "sleep 0.3 " & "mouseup 1")
     End Sub
 
     ''' <summary>Counts the pixels of a colour that the control shows on the screen now.</summary>
