@@ -92,6 +92,43 @@ Public Module Ui
         Next
     End Sub
 
+    ''' <summary>
+    ''' Runs action while a timer presses the button with the given text on any dialog that the
+    ''' action opens, as a user would.
+    ''' </summary>
+    Public Sub Answering(ByVal buttonText As String, ByVal action As Action)
+        Dim presser As New System.Windows.Forms.Timer
+        presser.Interval = 100
+        AddHandler presser.Tick, Sub()
+                                     For Each frm As Form In Application.OpenForms
+                                         If frm.Modal Then
+                                             Dim btn As Button = FindButton(frm, buttonText)
+                                             If btn IsNot Nothing Then
+                                                 btn.PerformClick()
+                                                 Exit Sub
+                                             End If
+                                         End If
+                                     Next
+                                 End Sub
+        presser.Start()
+        Try
+            action()
+            Pump(200)
+        Finally
+            presser.Stop()
+            presser.Dispose()
+        End Try
+    End Sub
+
+    Private Function FindButton(ByVal parent As Control, ByVal text As String) As Button
+        For Each c As Control In parent.Controls
+            If TypeOf c Is Button AndAlso c.Text.Replace("&", "") = text Then Return DirectCast(c, Button)
+            Dim inner As Button = FindButton(c, text)
+            If inner IsNot Nothing Then Return inner
+        Next
+        Return Nothing
+    End Function
+
     Public Sub Pump(ByVal milliseconds As Integer)
         Dim stopAt As Date = Date.Now.AddMilliseconds(milliseconds)
         While Date.Now < stopAt
