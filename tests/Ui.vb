@@ -32,7 +32,7 @@ Public Module Ui
             End If
         End SyncLock
         Dim failure As ExceptionDispatchInfo = Nothing
-        objMarshal.Invoke(New MethodInvoker(Sub()
+        Dim done As IAsyncResult = objMarshal.BeginInvoke(New MethodInvoker(Sub()
                                                 Try
                                                     body()
                                                 Catch ex As Exception
@@ -46,6 +46,8 @@ Public Module Ui
                                                     Pump(100)
                                                 End Try
                                             End Sub))
+        ' A body that hangs, such as a paint loop that never ends, fails its test.
+        If Not done.AsyncWaitHandle.WaitOne(TimeSpan.FromMinutes(2)) Then Throw New TimeoutException("The test body did not return.")
         If failure IsNot Nothing Then failure.Throw()
     End Sub
 
