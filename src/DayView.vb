@@ -240,7 +240,6 @@ Partial Public Class DayView
         dvtbsTitleBorderStyle = dvTitleBorderStyle.FixedSingle
         dvtaTitleAppearance = dvTitleAppearance.Flat
         colTitleBarForeColor = Color.Black
-        colTitleBarBackColor = Color.Gainsboro
         colTitleDefaultColor1 = Color.Gainsboro
         colTitleDefaultColor2 = Color.Silver
         colTitleTodayColor1 = Color.Moccasin
