@@ -12,7 +12,7 @@ Partial Public Class DayView
         bIsTitleNotRefreshed = False
 
         Me.panTitle.Visible = TitleBarVisible
-        Me.lblTitle.Visible = Me.panTitle.Visible
+        Me.lblTitle.Visible = TitleBarVisible
         Me.lblTitle.Font = TitleBarFont
 
         If Me.DayViewTitle = "" Then

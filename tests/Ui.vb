@@ -53,9 +53,10 @@ Public Module Ui
 
     ''' <summary>
     ''' Shows a DayView docked Fill on a new form and dismisses the evaluation notice that its
-    ''' Load shows. Errors the control reports are collected in errors.
+    ''' Load shows. Errors the control reports are collected in errors; beforeShow, if given,
+    ''' sets the DayView up before its form is shown.
     ''' </summary>
-    Public Function ShowDayView(ByVal errors As List(Of Exception), Optional ByVal left As Integer = 0, Optional ByVal height As Integer = 600) As DayView
+    Public Function ShowDayView(ByVal errors As List(Of Exception), Optional ByVal left As Integer = 0, Optional ByVal height As Integer = 600, Optional ByVal beforeShow As Action(Of DayView) = Nothing) As DayView
         Dim frm As New Form
         frm.StartPosition = FormStartPosition.Manual
         frm.Location = New Point(left, 0)
@@ -64,6 +65,7 @@ Public Module Ui
         AddHandler dv.ErrorRaised, Sub(sender, e) errors.Add(e.ex)
         dv.Dock = DockStyle.Fill
         frm.Controls.Add(dv)
+        If beforeShow IsNot Nothing Then beforeShow(dv)
         Show(frm)
         Return dv
     End Function
