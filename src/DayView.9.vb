@@ -464,18 +464,13 @@ Partial Public Class DayView
         If Not objNewAppointment.ItemIsAllDayApp Then
             If StopAdditemOverlap AndAlso Not Me.arrAppointments Is Nothing Then
                 For Each objApp As Appointment In Me.arrAppointments
-                    ' An existing item counts as overlapping when its start falls in [new start,
-                    ' new end) or its end falls in (new start, new end]. Touching items such as
-                    ' 9:00-10:00 and 10:00-11:00 do not overlap. Only the date and the time of day
-                    ' are compared.
+                    ' An existing item counts as overlapping when either item's start or end
+                    ' falls inside the other (Utils.IsOverlappingTimes tests both ways), so an item
+                    ' wholly inside another overlaps too. Touching items such as 9:00-10:00 and
+                    ' 10:00-11:00 do not overlap. Only the date and the time of day are compared.
                     If objApp.ItemDate.Date = objNewAppointment.ItemDate.Date _
                         And Not objApp.ItemIsAllDayApp _
-                        And _
-                        ((objApp.ItemStartTime.TimeOfDay >= objNewAppointment.ItemStartTime.TimeOfDay _
-                            And objApp.ItemStartTime.TimeOfDay < objNewAppointment.ItemEndTime.TimeOfDay) _
-                            Or _
-                            (objApp.ItemEndTime.TimeOfDay > objNewAppointment.ItemStartTime.TimeOfDay _
-                            And objApp.ItemEndTime.TimeOfDay <= objNewAppointment.ItemEndTime.TimeOfDay)) Then
+                        And Utils.IsOverlappingTimes(objApp.ItemStartTime, objApp.ItemEndTime, objNewAppointment.ItemStartTime, objNewAppointment.ItemEndTime) Then
                         ' A rejected item is not added. Only the event reports the rejection.
                         RaiseEvent AddItemOverlap(Me, New EventArgs)
                         Exit Sub

@@ -45,6 +45,7 @@ Public Class ItemTests
                    dv.AddItem(day.AddHours(9), day.AddHours(10), day, "first")
                    dv.StopAdditemOverlap = True
                    dv.AddItem(day.AddHours(9.5), day.AddHours(11), day, "overlaps")
+                   dv.AddItem(day.AddHours(9.25), day.AddHours(9.75), day, "inside")
                    ' Touching items do not overlap.
                    dv.AddItem(day.AddHours(10), day.AddHours(11), day, "touches")
                    dv.StopAdditemWorkDay = True
@@ -56,7 +57,7 @@ Public Class ItemTests
 
                    Assert.Equal(2, dv.ItemCount)
                    Assert.Equal("touches", dv.ItemText(1))
-                   Assert.Equal(1, overlap)
+                   Assert.Equal(2, overlap)
                    Assert.Equal(3, outside)
                    Assert.Equal(1, limit)
                    Assert.Empty(errors)
