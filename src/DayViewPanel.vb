@@ -1586,6 +1586,7 @@ Friend Class DayViewPanel
                 'Check for appointment to drag
                 Dim iDraggingAppTop As Integer = Me.PointToClient(MousePosition).Y
                 For Each obj As Appointment In objDayView.Appointments
+                    obj.IsReadyToDrag = False
 
                     If AppReadyToDrag(obj, False) = True Then
                         objAppointmentToDrag = obj

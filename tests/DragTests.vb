@@ -28,6 +28,21 @@ Public Class DragTests
                    Assert.Equal(Date.Today.AddHours(14), app.ItemEndTime)
                    Assert.False(app.IsDragging)
                    Assert.Equal({CInt(ChangedPart.StartAndEndTime)}, changed)
+
+                   ' After a double click on one item, pressing another still drags that one.
+                   Dim other As Appointment = dv.AddItem(Date.Today.AddHours(10), Date.Today.AddHours(11), Date.Today, "Other")
+                   dv.Refresh()
+                   Ui.Pump(200)
+                   Dim events As New List(Of String)
+                   AddHandler dv.ItemDoubleClick, Sub(s, e) events.Add("double " & e.appText)
+                   AddHandler dv.ItemMouseDown, Sub(s, e) events.Add("down " & e.appText)
+                   Ui.Click(p, p.Width \ 2, app.Top + 15, 2)
+                   Assert.Contains("double Move me", events)
+                   events.Clear()
+                   Ui.Drag(p, p.Width \ 2, other.Top + 15, p, p.Width \ 2, other.Top + 15 + 85)
+                   Assert.Equal({"down Other"}, events)
+                   Assert.Equal(Date.Today.AddHours(12), other.ItemStartTime)
+                   Assert.Equal(Date.Today.AddHours(13), other.ItemEndTime)
                    Assert.Empty(errors)
                End Sub)
     End Sub
