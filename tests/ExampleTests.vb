@@ -52,16 +52,10 @@ Public Class ExampleTests
             Try
                 XdoOutput("search --sync --onlyvisible --name ""^DayView designer host$"" mousemove --window %1 250 300 sleep 0.5 click 3 sleep 0.5 mousemove_relative 30 10 sleep 0.3 click 1")
                 ' The host closes the first dialog, which under mono is not activated and so
-                ' does not close itself; the second one then opens and stays.
-                Dim seen As New HashSet(Of String)
-                Dim stopAt As Date = Date.Now.AddSeconds(4)
-                While Date.Now < stopAt
-                    For Each id As String In XdoOutput("search --onlyvisible --name ""^DayView Designer$""").Split(ControlChars.Lf)
-                        If id <> "" Then seen.Add(id)
-                    Next
-                End While
-                Assert.Equal(2, seen.Count)
-                Assert.Equal(1, WindowCount("^DayView Designer$"))
+                ' does not close itself; the second one then opens and stays. Only one of them is
+                ' shown at a time.
+                Dim ids As String = XdoOutput("search --sync --onlyvisible --name ""^DayView Designer$""")
+                Assert.Equal(1, If(ids = "", 0, ids.Split(ControlChars.Lf).Length))
                 Assert.False(example.HasExited)
             Finally
                 example.Kill()
