@@ -18,8 +18,9 @@ Public Class ExampleTests
         End Using
     End Function
 
-    Private Shared Function WindowCount(ByVal name As String) As Integer
-        Dim ids As String = XdoOutput("search --onlyvisible --name """ & name & """")
+    ' Counts the visible windows of that name; with wait, first waits until there is one.
+    Private Shared Function WindowCount(ByVal name As String, Optional ByVal wait As Boolean = False) As Integer
+        Dim ids As String = XdoOutput("search " & If(wait, "--sync ", "") & "--onlyvisible --name """ & name & """")
         Return If(ids = "", 0, ids.Split(ControlChars.Lf).Length)
     End Function
 
@@ -54,8 +55,7 @@ Public Class ExampleTests
                 ' The host closes the first dialog, which under mono is not activated and so
                 ' does not close itself; the second one then opens and stays. Only one of them is
                 ' shown at a time.
-                Dim ids As String = XdoOutput("search --sync --onlyvisible --name ""^DayView Designer$""")
-                Assert.Equal(1, If(ids = "", 0, ids.Split(ControlChars.Lf).Length))
+                Assert.Equal(1, WindowCount("^DayView Designer$", wait:=True))
                 Assert.False(example.HasExited)
             Finally
                 example.Kill()
