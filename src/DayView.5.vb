@@ -593,7 +593,8 @@ Partial Public Class DayView
                     sb.AppendLine("SEQUENCE:" & app.ItemSequence)
                 End If
                 If app.ItemText <> "" Then
-                    sb.AppendLine("DESCRIPTION:" & app.ItemText)
+                    ' Later description lines are folded with a leading space, as ExportvCalendar does.
+                    sb.AppendLine("DESCRIPTION:" & app.ItemText.Replace(vbLf, vbLf & " "))
                 End If
                 If app.ItemTitleString <> "" Then
                     sb.AppendLine("SUMMARY:" & app.ItemTitleString)

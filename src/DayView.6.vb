@@ -48,7 +48,9 @@ Partial Public Class DayView
                     If .ItemOrganizer <> "" Then vCalendar.AppendLine("ORGANIZER:" & .ItemOrganizer)
                     If .ItemPriority <> "" Then vCalendar.AppendLine("PRIORITY:" & .ItemPriority) 'PRIORITY:5 / 2
                     If .ItemSequence <> "" Then vCalendar.AppendLine("SEQUENCE:" & .ItemSequence) 'SEQUENCE:0 /2
-                    If .ItemText <> "" Then vCalendar.AppendLine("DESCRIPTION;ENCODING=QUOTED-PRINTABLE:" & .ItemText)
+                    ' Each later line of a multi-line description is folded (starts with a space), so
+                    ' the importer keeps it as text even when it holds a colon.
+                    If .ItemText <> "" Then vCalendar.AppendLine("DESCRIPTION;ENCODING=QUOTED-PRINTABLE:" & .ItemText.Replace(vbLf, vbLf & " "))
                     If .ItemTitleString <> "" Then vCalendar.AppendLine("SUMMARY;ENCODING=QUOTED-PRINTABLE:" & .ItemTitleString)
                     If .ItemUID <> "" Then vCalendar.AppendLine("UID:" & .ItemUID)
 
@@ -105,9 +107,10 @@ Partial Public Class DayView
 
                         For Each Line As String In Cal
                             ' A line counts as a property only if it has a colon after the first
-                            ' character. Any other line is a continuation and is kept only while
-                            ' inside DESCRIPTION.
-                            If Line.IndexOf(":") > 0 Then
+                            ' character and does not start with a space. Any other line is a
+                            ' continuation and is kept, less a folding space, only while inside
+                            ' DESCRIPTION.
+                            If Line.IndexOf(":") > 0 AndAlso Not Line.StartsWith(" ") Then
                                 Dim PropertyName As String = "", PropertyData As String = ""
                                 PropertyName = Line.Substring(0, Line.IndexOf(":"))
                                 PropertyData = Line.Substring(Line.IndexOf(":") + 1, Line.Length - Line.IndexOf(":") - 1)
@@ -117,7 +120,7 @@ Partial Public Class DayView
                                 If PropertyName = "DESCRIPTION" Then IsImportingDescription = True Else IsImportingDescription = False
                                 App.ImportProperty(PropertyName, PropertyData)
                             ElseIf IsImportingDescription = True Then
-                                App.ItemText = App.ItemText & sCrLf & Line
+                                App.ItemText = App.ItemText & sCrLf & If(Line.StartsWith(" "), Line.Substring(1), Line)
                             End If
                         Next
 

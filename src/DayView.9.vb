@@ -23,7 +23,8 @@ Partial Public Class DayView
 
 
         ' The bitmap is sized before panTitle's height changes. StretchImage scales it to the new
-        ' size.
+        ' size. The bitmap it replaces is released at the end.
+        Dim gOldImage As Image = Me.pboxTitle.Image
         Dim gBitmap As New Bitmap(Me.pboxTitle.Width, Me.pboxTitle.Height)
         Dim gGraphic As Graphics = Graphics.FromImage(gBitmap)
 
@@ -69,11 +70,13 @@ Partial Public Class DayView
             If Me.DayViewDate.Date = System.DateTime.Now.Date Then
                 gLinearGradientBrush = New LinearGradientBrush(gGraphic.VisibleClipBounds, Me.TitleBarTodayColors(0), Me.TitleBarTodayColors(1), LinearGradientMode.Vertical)
             Else
+                gDrawPen.Dispose()
                 gDrawPen = New Pen(Me.TitleBarDefaultColors(1))
                 gLinearGradientBrush = New LinearGradientBrush(gGraphic.VisibleClipBounds, Me.TitleBarDefaultColors(0), Me.TitleBarDefaultColors(1), LinearGradientMode.Vertical)
             End If
 
             gGraphic.FillRectangle(gLinearGradientBrush, gGraphic.VisibleClipBounds)
+            gLinearGradientBrush.Dispose()
 
             Dim gRect As New Rectangle(CInt(gGraphic.VisibleClipBounds.X), CInt(gGraphic.VisibleClipBounds.Y + gMidY), CInt(gGraphic.VisibleClipBounds.Width), CInt(gGraphic.VisibleClipBounds.Height - gMidY))
             If Me.DayViewDate.Date = System.DateTime.Now.Date Then
@@ -84,8 +87,10 @@ Partial Public Class DayView
                 gLinearGradientBrush = New LinearGradientBrush(gRect, Me.TitleBarDefaultColors(1), Me.TitleBarDefaultColors(0), LinearGradientMode.Vertical)
             End If
             gGraphic.FillRectangle(gLinearGradientBrush, gRect)
+            gLinearGradientBrush.Dispose()
 
             gGraphic.DrawLine(gDrawPen, gGraphic.VisibleClipBounds.X, gMidY, gGraphic.VisibleClipBounds.X + gGraphic.VisibleClipBounds.Width, gMidY)
+            gDrawPen.Dispose()
 
             Dim path As New GraphicsPath
             path.AddRectangle(gGraphic.VisibleClipBounds)
@@ -102,6 +107,8 @@ Partial Public Class DayView
             End If
 
             gGraphic.FillRectangle(pthGrBrush, gGraphic.VisibleClipBounds)
+            pthGrBrush.Dispose()
+            path.Dispose()
 
             Me.pboxTitle.Visible = True
             Me.pboxTitle.SizeMode = PictureBoxSizeMode.StretchImage
@@ -144,6 +151,9 @@ Partial Public Class DayView
         gGraphic.DrawLine(gPen, gGraphic.VisibleClipBounds.Width, 0, gGraphic.VisibleClipBounds.Width, gGraphic.VisibleClipBounds.Height)
         ' Inner right border
         gGraphic.DrawLine(gPen, gGraphic.VisibleClipBounds.Width - 1, 0, gGraphic.VisibleClipBounds.Width - 1, gGraphic.VisibleClipBounds.Height)
+        gPen.Dispose()
+        gGraphic.Dispose()
+        If gOldImage IsNot Nothing Then gOldImage.Dispose()
     End Sub
 
     Friend Sub RefreshAllAppointmentsBar(Optional ByVal isAlwaysChangeHeight As Boolean = False)
@@ -314,6 +324,7 @@ Partial Public Class DayView
                     Dim gText As String = CStr(IIf(objApp.ItemTitle, objApp.ItemTitleString, objApp.ItemText))
                     Dim gGraphic As Graphics = Graphics.FromHwnd(Me.Handle)
                     Dim gTextSize As SizeF = gGraphic.MeasureString(gText, Me.ItemTitleFont)
+                    gGraphic.Dispose()
                     If gMaxItemHeight < gTextSize.Height Then gMaxItemHeight = CInt(gTextSize.Height)
                 End If
             Next
@@ -515,14 +526,14 @@ Partial Public Class DayView
                     Dim dtItemRow As DataRow = dtItems.NewRow
                     ' The row is attached before LoadToDataRow runs so the values are written into
                     ' it. If writing fails, the row is not added to the table, but the appointment
-                    ' stays in the list.
+                    ' stays in the list, and the error is raised through ErrorRaised.
                     objNewAppointment.ItemDataSourceRow = dtItemRow
 
                     Try
                         objNewAppointment.LoadToDataRow(Me, Nothing)
                         dtItems.Rows.Add(dtItemRow)
-                    Catch
-
+                    Catch ex As Exception
+                        RaiseErrorEvent(ex)
                     End Try
                 End If
             End If

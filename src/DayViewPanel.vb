@@ -103,6 +103,7 @@ Friend Class DayViewPanel
         Dim g As Graphics = Graphics.FromHwnd(Me.Handle)
         Dim e As New PaintEventArgs(g, New Rectangle(0, 0, Me.Width, Me.Height))
         OnPaint(e)
+        g.Dispose()
     End Sub
 
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
@@ -705,7 +706,9 @@ Friend Class DayViewPanel
 
         gh = Graphics.FromHwnd(Me.Handle)
         gh.DrawImage(bmpBackupGh, 0, 0)
+        gh.Dispose()
         g.Dispose()
+        bmpBackupGh.Dispose()
     End Sub
 
 #Region "CALCULATE APPOINTMENTS VISIBLE POSITIONS"
@@ -1065,11 +1068,12 @@ Friend Class DayViewPanel
                 ' The body is measured with the bold title font but drawn with ItemFont.
                 Dim fltItemTextHeight As Single = g.MeasureString(sItemText, fntItemTitle).Height
 
-                If fltItemTextHeight < drawRect.Height - (0 - iStartPosY) Then
+                If fltItemTextHeight < drawRect.Height - iStartPosY Then
 
                     DrawTextLineWithWordWrap(g, sItemText, fntItemText, bshItemText, drawRect, iStartPosY)
                 End If
             End If
+            fntItemTitle.Dispose()
 
         Else
             '*******************
@@ -1309,6 +1313,8 @@ Friend Class DayViewPanel
                     drawTextRect.X = recImg.X + recImg.Width
                     drawTextRect.Width = drawTextRect.Width - recImg.Width
                 End If
+                ' Both sources hand out a new image on each call, so it is released here.
+                img.Dispose()
             End If
         End If
 
@@ -1643,6 +1649,8 @@ Friend Class DayViewPanel
                         Dim bIsAppReadyToStretch As Short = AppReadyToStretch(obj)
                         If bIsAppReadyToStretch > 0 Then
                             appToStretch = obj
+                            ' A press on an edge starts no time selection either.
+                            bIsAppDragging = True
 
                             If bIsAppReadyToStretch = 1 Then
                                 obj.IsStretchingToTop = True
@@ -1950,7 +1958,7 @@ Friend Class DayViewPanel
                         ' Marks the appointment for full-width layout here until the drop clears
                         ' the flag.
                         objAppointment.IsNewInDayView = True
-                        objAppointment.Top = CInt(Truncate((objAppointment.TemporaryStartTime.Hour * 60 + objAppointment.TemporaryStartTime.Minute - iStartHour * 60) * dblMinuteHeight) - iPanTop)
+                        objAppointment.Top = CInt(Truncate((objAppointment.ItemStartTime.Hour * 60 + objAppointment.ItemStartTime.Minute - iStartHour * 60) * dblMinuteHeight) - iPanTop)
                         objAppointment.SetNewHeight(CInt((objAppointment.ItemEndTime.Hour * 60 + objAppointment.ItemEndTime.Minute - objAppointment.ItemStartTime.Hour * 60 - objAppointment.ItemStartTime.Minute) * dblMinuteHeight))
 
                         Dim objNewDragEndEventarg As DragEventArgs = New DragEventArgs(objAppointment, drgevent.KeyState, drgevent.X, drgevent.Y, drgevent.AllowedEffect, drgevent.Effect)

@@ -63,6 +63,7 @@ Partial Friend Class DayViewPanel2
         pe = New PaintEventArgs(gr, rec)
 
         OnPaint(pe)
+        gr.Dispose()
     End Sub
 
     ''' <summary>Paint Header Area</summary>
@@ -247,7 +248,9 @@ Partial Friend Class DayViewPanel2
         ' why ExtPaint can draw by calling OnPaint directly.
         gCnv = Graphics.FromHwnd(Me.Handle)
         gCnv.DrawImage(drawBitMap, 0, 0)
+        gCnv.Dispose()
         g.Dispose()
+        drawBitMap.Dispose()
     End Sub
 
     ''' <summary>Draw round rectangle</summary>
@@ -424,11 +427,12 @@ Partial Friend Class DayViewPanel2
 
             If s2 <> "" Then
                 objStringSize = g.MeasureString(s2, objTitleFont)
-                If objStringSize.Height < drawRect.Height - (0 - iTopShift) Then
+                If objStringSize.Height < drawRect.Height - iTopShift Then
                     DrawTextLineWithWordWrap(g, s2, objTextFont, objFontBrush, _
                         drawRect, iTopShift)
                 End If
             End If
+            objTitleFont.Dispose()
         Else
             Dim objTextTitleFont As Font = objDayView.ItemTitleFont
             Dim objTextTextFont As Font = objDayView.ItemFont
@@ -498,6 +502,11 @@ Partial Friend Class DayViewPanel2
                 DrawTextLineWithWordWrap(g, s2, objTextTextFont, objFontBrush, _
                         drawRect, iTopShift)
 
+            End If
+            ' The fonts made for a selected item are this paint's own.
+            If objAppointment.IsSelected Then
+                objTextTitleFont.Dispose()
+                objTextTextFont.Dispose()
             End If
         End If
 
@@ -721,6 +730,9 @@ Partial Friend Class DayViewPanel2
                         drawTitleRect.X = drawTitleImageRect.X + drawTitleImageRect.Width
                         drawTitleRect.Width -= drawTitleImageRect.Width
                     End If
+                    ' Both sources hand out a new image on each call: the loaded file, or the
+                    ' image list's copy.
+                    objImage.Dispose()
                 End If
             End If
         End If

@@ -11,7 +11,7 @@ Public Class CalendarTests
                        Dim errors As New List(Of Exception)
                        Dim dv As DayView = Ui.ShowDayView(errors)
                        Dim day As Date = Date.Today
-                       Dim timed As Appointment = dv.AddItem(day.AddHours(9), day.AddHours(10.5), day, "Line one" & vbCrLf & "Line two", addTitleString:="Summary")
+                       Dim timed As Appointment = dv.AddItem(day.AddHours(9), day.AddHours(10.5), day, "Line one" & vbCrLf & "Line two at 10:30", addTitleString:="Summary")
                        timed.ItemLocation = "Room 2"
                        Dim allDay As Appointment = dv.AddItem(day, day, day, "Holiday", addIsAllDayApp:=True)
                        Dim timedIndex As Integer = dv.Appointments.IndexOf(timed)
@@ -39,7 +39,7 @@ Public Class CalendarTests
                        Next
                        For Each meeting As Appointment In apps.GetRange(2, 2)
                            Assert.False(meeting.ItemIsAllDayApp)
-                           Assert.Equal("Line one" & vbCrLf & "Line two", meeting.ItemText)
+                           Assert.Equal("Line one" & vbCrLf & "Line two at 10:30", meeting.ItemText)
                            Assert.Equal("Room 2", meeting.ItemLocation)
                            Assert.Equal(day.AddHours(9).TimeOfDay, meeting.ItemStartTime.TimeOfDay)
                            Assert.Equal(day.AddHours(10.5).TimeOfDay, meeting.ItemEndTime.TimeOfDay)

@@ -87,6 +87,11 @@ Public Class DragTests
 
                    Assert.Equal(Date.Today.AddHours(9), app.ItemStartTime)
                    Assert.Equal(Date.Today.AddHours(11), app.ItemEndTime)
+
+                   ' Pressed 2 pixels below the edge, outside the item, it stretches all the same.
+                   bottom = app.Top + app.Height
+                   Ui.Drag(p, p.Width \ 2, bottom + 2, p, p.Width \ 2, bottom + 42)
+                   Assert.Equal(Date.Today.AddHours(12), app.ItemEndTime)
                    Assert.Empty(errors)
                End Sub)
     End Sub
