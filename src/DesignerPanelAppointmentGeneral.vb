@@ -75,8 +75,8 @@ Friend Class DesignerPanelAppointmentGeneral
         OpenFileDialog1.FilterIndex = 1
         If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             Try
-                ' An unreadable file makes the Bitmap constructor throw. The empty Catch then
-                ' leaves both the panel and the image list unchanged.
+                ' An unreadable file makes the Bitmap constructor throw. The Catch then tells the
+                ' user and leaves both the panel and the image list unchanged.
                 Dim ObjImageRef As New Bitmap(OpenFileDialog1.FileName)
                 If Not ObjImageRef Is Nothing Then
                     ' The new box goes one row below the lowest one. With tops 10 and 35 it lands
@@ -108,7 +108,8 @@ Friend Class DesignerPanelAppointmentGeneral
                     End If
                     _ObjDayView.ItemIconImageList.Images.Add(ObjImageRef)
                 End If
-            Catch
+            Catch ex As Exception
+                MsgBox(ex.Message)
             End Try
         End If
     End Sub
@@ -165,7 +166,7 @@ Friend Class DesignerPanelAppointmentGeneral
                     vShiftImage = True
                     pb = ObjControl
                     If pb.Top > vTopSelection Then
-                        pb.Top -= 22
+                        pb.Top -= 25
                     End If
                 End If
             Next

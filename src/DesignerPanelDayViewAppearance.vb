@@ -15,10 +15,10 @@ Friend Class DesignerPanelDayViewAppearance
         pbHighlightColor.BackColor = objDayView.HighlightColor
         chkScrollBarVisible.Checked = objDayView.ScrollBarVisible
 
-        ' Value is checked against the Maximum in force at this point, 255 from the designer; the
-        ' control's own maximum is only applied on the next line.
-        nudScrollValue.Value = objDayView.ScrollValue
+        ' The control's own maximum replaces the designer's 255 first, because Value is checked
+        ' against the Maximum in force when it is set.
         nudScrollValue.Maximum = objDayView.ScrollBarMaximum
+        nudScrollValue.Value = objDayView.ScrollValue
         pbShadowColor.BackColor = objDayView.ShadowColor
 
         ' Indices follow the Items order in the designer, "None" then "Fixed Single". Any other

@@ -1,6 +1,9 @@
 Friend Class DesignerPanelTimebarSettings
 
     Private _ObjDayView As DayView
+    ' The last image this page loaded. An image the DayView came with is left alone, because
+    ' Cancel can put it back.
+    Private _LoadedImage As Bitmap
 
     Friend Sub LoadProperties(objDayView As DayView)
         ' The field is set before any control is filled, because each assignment below raises its
@@ -142,16 +145,19 @@ Friend Class DesignerPanelTimebarSettings
     Private Sub btnLoadImage_Click(sender As Object, e As System.EventArgs) Handles btnLoadImage.Click
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
-                ' A file that cannot be read as an image raises here, and the catch leaves the
-                ' preview and control as they were.
+                ' A file that cannot be read as an image raises here, and the catch tells the user
+                ' and leaves the preview and control as they were.
                 Dim ObjImage As Bitmap = New Bitmap(OpenFileDialog1.FileName)
                 If ObjImage IsNot Nothing Then
                     ' The preview and the control hold the same Bitmap instance.
                     pbTimeBarImage.BackgroundImage = ObjImage
                     _ObjDayView.TimeBarImage = ObjImage
                     btnClearImage.Enabled = True
+                    If _LoadedImage IsNot Nothing Then _LoadedImage.Dispose()
+                    _LoadedImage = ObjImage
                 End If
             Catch ex As Exception
+                MsgBox(ex.Message)
             End Try
         End If
     End Sub
@@ -159,6 +165,8 @@ Friend Class DesignerPanelTimebarSettings
     Private Sub btnClearImage_Click(sender As Object, e As System.EventArgs) Handles btnClearImage.Click
         pbTimeBarImage.BackgroundImage = Nothing
         _ObjDayView.TimeBarImage = Nothing
+        If _LoadedImage IsNot Nothing Then _LoadedImage.Dispose()
+        _LoadedImage = Nothing
         ' Only a successful load or LoadProperties with an image enables Clear again.
         btnClearImage.Enabled = False
     End Sub

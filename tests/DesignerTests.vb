@@ -35,7 +35,8 @@ Public Class DesignerTests
     Public Sub EveryTreeNodeShowsItsPage()
         Ui.Run(Sub()
                    Dim errors As New List(Of Exception)
-                   Dim frm As DesignerForm = ShowDesigner(Ui.ShowDayView(errors))
+                   Dim dv As DayView = Ui.ShowDayView(errors)
+                   Dim frm As DesignerForm = ShowDesigner(dv)
                    Dim tags As New List(Of String)
                    Dim walk As Action(Of TreeNodeCollection) = Nothing
                    walk = Sub(nodes)
@@ -52,6 +53,13 @@ Public Class DesignerTests
                        Assert.True(page.Visible, tag)
                        Assert.Equal(DockStyle.Fill, page.Dock)
                    Next
+
+                   ' The Appearance page loads a scroll value past its designed maximum of 255.
+                   dv.HourHeight = 500
+                   dv.MarkersTick = MarkerTimeSnapSize.ap1Minute
+                   dv.ScrollValue = 1000
+                   frm.panDayViewAppearance.LoadProperties(dv)
+                   Assert.Equal(1000, frm.panDayViewAppearance.nudScrollValue.Value)
                    Assert.Empty(errors)
                End Sub)
     End Sub
