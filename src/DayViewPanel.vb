@@ -114,10 +114,10 @@ Friend Class DayViewPanel
         Dim g As Graphics
         ' The whole frame is built in this bitmap and copied to the window in one DrawImage call
         ' at the end, so a half-drawn frame is never shown.
-        Dim bmpBackupGh As Bitmap = New Bitmap(Me.Width, Me.Height)
-        g = Graphics.FromImage(bmpBackupGh)
+        Dim drawBitMap As Bitmap = New Bitmap(Me.Width, Me.Height)
+        g = Graphics.FromImage(drawBitMap)
         g.Clear(Color.White)
-        Dim gh As Graphics
+        Dim gWindow As Graphics
 
         'DayView Exist
         If Not objDayView Is Nothing Then
@@ -165,20 +165,20 @@ Friend Class DayViewPanel
 
             ' Number of marker lines across the visible hours. For example, 10 visible hours at
             ' 15-minute ticks give 40 lines.
-            Dim intPanHeight As Integer
+            Dim intMarkerCount As Integer
             Select Case objDayView.MarkersTick
                 Case MarkerTimeSnapSize.ap1Minute
-                    intPanHeight = (objDayView.VisibleHoursCount) * 60
+                    intMarkerCount = (objDayView.VisibleHoursCount) * 60
                 Case MarkerTimeSnapSize.ap5Minutes
-                    intPanHeight = (objDayView.VisibleHoursCount) * 12
+                    intMarkerCount = (objDayView.VisibleHoursCount) * 12
                 Case MarkerTimeSnapSize.ap10Minutes
-                    intPanHeight = (objDayView.VisibleHoursCount) * 6
+                    intMarkerCount = (objDayView.VisibleHoursCount) * 6
                 Case MarkerTimeSnapSize.ap15Minutes
-                    intPanHeight = (objDayView.VisibleHoursCount) * 4
+                    intMarkerCount = (objDayView.VisibleHoursCount) * 4
                 Case MarkerTimeSnapSize.ap30Minutes
-                    intPanHeight = (objDayView.VisibleHoursCount) * 2
+                    intMarkerCount = (objDayView.VisibleHoursCount) * 2
                 Case MarkerTimeSnapSize.ap60Minutes
-                    intPanHeight = objDayView.VisibleHoursCount
+                    intMarkerCount = objDayView.VisibleHoursCount
             End Select
             ' ScrollValue counts marker ticks, so the pixel scroll is ticks × tick minutes × px
             ' per minute. For example, 8 × 15 × 0.8 = 96 px. Every y drawn or hit-tested subtracts
@@ -209,8 +209,6 @@ Friend Class DayViewPanel
 
                     Dim penMain As Pen = New Pen(objDayView.MarkersTickColor)
                     Dim penHour As Pen = New Pen(objDayView.MarkersHourColor)
-                    Dim fnt As Font = New Font(FontFamily.GenericSansSerif, 8)
-                    Dim brs As Brush = Brushes.Black
 
                     ' When the next tick lands on a quarter, half or full hour, intTop is reset to
                     ' an exact multiple of iMinutesStep instead of adding the fractional step.
@@ -220,7 +218,7 @@ Friend Class DayViewPanel
                     Dim intTop As Integer = CInt(Truncate(dblMinuteHeight * CInt(objDayView.MarkersTick)))
 
                     Dim i As Integer = 1
-                    While i <= intPanHeight
+                    While i <= intMarkerCount
                         ' A tick whose minute count is a whole number of hours gets the hour pen.
                         If i * CInt(objDayView.MarkersTick) / 60 = Truncate(i * CInt(objDayView.MarkersTick) / 60) Then
                             'MARKER IS AN HOUR
@@ -256,7 +254,6 @@ Friend Class DayViewPanel
 
                     penMain.Dispose()
                     penHour.Dispose()
-                    fnt.Dispose()
                 End If
             End If
 
@@ -374,11 +371,11 @@ Friend Class DayViewPanel
                 ' into.
                 Dim iMaxAppNum As Integer = 0
                 For iIndex = 0 To objDayView.Appointments.Count - 1
-                    Dim objApp As Appointment = CType(objDayView.Appointments(iIndex), Appointment)
+                    Dim objApp As Appointment = objDayView.Appointments(iIndex)
                     If objDayView.CheckAppDate(objApp.ItemDate) _
                         And Me.IsAppointmentVisible(objApp) Then
 
-                        Dim iAppNum As Integer = Me.CalculateCrossedAppoitmentCount(objApp)
+                        Dim iAppNum As Integer = Me.CalculateCrossedAppointmentCount(objApp)
                         objApp.OverlappedAppointmentsNum = iAppNum
 
                         If iAppNum > iMaxAppNum Then
@@ -402,7 +399,7 @@ Friend Class DayViewPanel
                 End If
 
                 For iIndex = 0 To objDayView.Appointments.Count - 1
-                    Dim objApp As Appointment = CType(objDayView.Appointments(iIndex), Appointment)
+                    Dim objApp As Appointment = objDayView.Appointments(iIndex)
                     If objDayView.CheckAppDate(objApp.ItemDate) _
                         And Me.IsAppointmentVisible(objApp) Then
 
@@ -439,7 +436,7 @@ Friend Class DayViewPanel
 
                 'EXTEND APPOINTMENT WIDTH WHERE IS SPACE AVAIABLE
                 For iIndex = 0 To objDayView.Appointments.Count - 1
-                    Dim objApp As Appointment = CType(objDayView.Appointments(iIndex), Appointment)
+                    Dim objApp As Appointment = objDayView.Appointments(iIndex)
                     If objDayView.CheckAppDate(objApp.ItemDate) _
                         And Me.IsAppointmentVisible(objApp) Then
 
@@ -704,11 +701,11 @@ Friend Class DayViewPanel
             End If
         End If
 
-        gh = Graphics.FromHwnd(Me.Handle)
-        gh.DrawImage(bmpBackupGh, 0, 0)
-        gh.Dispose()
+        gWindow = Graphics.FromHwnd(Me.Handle)
+        gWindow.DrawImage(drawBitMap, 0, 0)
+        gWindow.Dispose()
         g.Dispose()
-        bmpBackupGh.Dispose()
+        drawBitMap.Dispose()
     End Sub
 
 #Region "CALCULATE APPOINTMENTS VISIBLE POSITIONS"
@@ -753,40 +750,40 @@ Friend Class DayViewPanel
 
     'RECALC AppointmentPartX TO VISIBLE X
     Private Function RecalcX(ByVal sourceX As Integer, ByVal isTimeBar As Boolean) As Integer
-        Dim timeBarVisible As Integer = 0
+        Dim timeBarWidth As Integer = 0
 
         ' The time bar's own x values are not shifted by its width; only appointment coordinates
         ' are.
         If isTimeBar = False And objDayView.TimeBarVisible = True Then
-            timeBarVisible = objDayView.TimeBarWidth
+            timeBarWidth = objDayView.TimeBarWidth
         End If
 
         ' Without the scroll bar, the panel's own Left is subtracted. With it, the scroll bar
         ' width is added, so with a 50 px time bar and a 17 px scroll bar, Left 1 maps to x 68.
         If objDayView.ScrollBarVisible = False Then
-            Return sourceX + timeBarVisible - Me.Left
+            Return sourceX + timeBarWidth - Me.Left
         Else
-            Return sourceX + timeBarVisible + objDayView.ScrollBarWidth
+            Return sourceX + timeBarWidth + objDayView.ScrollBarWidth
         End If
     End Function
 
     'RECALC Width (minus scroll bar and time bar)
     Private Function RecalcWidth(ByVal sourceX As Integer, ByVal isTimeBar As Boolean) As Integer
-        Dim timeBarVisible As Integer = 0
+        Dim timeBarWidth As Integer = 0
 
         If isTimeBar = False And objDayView.TimeBarVisible = True Then
-            timeBarVisible = objDayView.TimeBarWidth
+            timeBarWidth = objDayView.TimeBarWidth
         End If
 
         If objDayView.ScrollBarVisible = False Then
-            Return sourceX - timeBarVisible
+            Return sourceX - timeBarWidth
         Else
-            Return sourceX - objDayView.ScrollBarWidth - timeBarVisible
+            Return sourceX - objDayView.ScrollBarWidth - timeBarWidth
         End If
     End Function
 
     'DRAW VECTOR ROUND RECTANGLES
-    Private Function DrawRoundRect(ByVal g As Graphics, ByVal p As Pen, ByVal x As Single, ByVal y As Single, ByVal width As Single, ByVal height As Single, ByVal radius As Single, Optional ByVal isRoundingBottomEdges As Boolean = True, Optional ByVal isPaintAdditionalPoints As Boolean = False)
+    Private Sub DrawRoundRect(ByVal g As Graphics, ByVal p As Pen, ByVal x As Single, ByVal y As Single, ByVal width As Single, ByVal height As Single, ByVal radius As Single, Optional ByVal isRoundingBottomEdges As Boolean = True, Optional ByVal isPaintAdditionalPoints As Boolean = False)
         Dim r As Drawing2D.GraphicsPath = New Drawing2D.GraphicsPath
         r.AddLine(x + radius, y, x + width - (radius * 2), y)
         r.AddArc(x + width - (radius * 2), y, radius * 2, radius * 2, 270, 90)
@@ -827,10 +824,10 @@ Friend Class DayViewPanel
 
             g.DrawLine(p, x + width - radius, y + height - 1, x + width - radius + 1, y + height - 1)
         End If
-    End Function
+    End Sub
 
     'FILL VECTOR ROUND RECTANGLES
-    Private Function FillRoundRect(ByVal g As Graphics, ByVal b As Brush, ByVal x As Single, ByVal y As Single, ByVal width As Single, ByVal height As Single, ByVal radius As Single, Optional ByVal isRoundingBottomEdges As Boolean = True)
+    Private Sub FillRoundRect(ByVal g As Graphics, ByVal b As Brush, ByVal x As Single, ByVal y As Single, ByVal width As Single, ByVal height As Single, ByVal radius As Single, Optional ByVal isRoundingBottomEdges As Boolean = True)
         Dim r As Drawing2D.GraphicsPath = New Drawing2D.GraphicsPath
         r.AddLine(x + radius, y, x + width - (radius * 2), y)
         r.AddArc(x + width - (radius * 2), y, radius * 2, radius * 2, 270, 90)
@@ -857,14 +854,13 @@ Friend Class DayViewPanel
         r.CloseFigure()
         g.FillPath(b, r)
         r.Dispose()
-    End Function
+    End Sub
 
     'CALCULATE NUMBER OF APPOINTMENTS AND SET VALUES 
-    Private Function CalculateCrossedAppoitmentCount(ByRef objAppointment As Object) As Integer
+    Private Function CalculateCrossedAppointmentCount(ByRef objAppointment As Object) As Integer
 
         'Themself appointments arrays list
         Dim objArrAll As ArrayList = New ArrayList
-        Dim iMaxAppointmentCount As Integer = 0
 
         'regroup appointments by groups
 
@@ -878,21 +874,19 @@ Friend Class DayViewPanel
                     And Me.IsAppointmentVisible(obj) = True _
                     AndAlso Utils.IsOverlappingTimes(obj.ItemStartTime, obj.ItemEndTime, objAppointment.ItemStartTime, objAppointment.ItemEndTime) = True Then
 
-                    iMaxAppointmentCount += 1
-
                     Dim j, iFindedGroupIndex As Integer
                     iFindedGroupIndex = -1
 
                     j = 0
                     While iFindedGroupIndex = -1 And j < objArrAll.Count
-                        Dim currentGhArr As List(Of Appointment) = CType(objArrAll.Item(j), List(Of Appointment))
+                        Dim currentGroup As List(Of Appointment) = CType(objArrAll.Item(j), List(Of Appointment))
                         iFindedGroupIndex = j
 
                         Dim k As Integer = 0
-                        While iFindedGroupIndex > -1 And k < currentGhArr.Count
-                            Dim currentIterrateAppointment As Appointment = CType(currentGhArr.Item(k), Appointment)
+                        While iFindedGroupIndex > -1 And k < currentGroup.Count
+                            Dim groupAppointment As Appointment = currentGroup.Item(k)
 
-                            If Utils.IsOverlappingTimes(obj.ItemStartTime, obj.ItemEndTime, currentIterrateAppointment.ItemStartTime, currentIterrateAppointment.ItemEndTime) = False Then
+                            If Utils.IsOverlappingTimes(obj.ItemStartTime, obj.ItemEndTime, groupAppointment.ItemStartTime, groupAppointment.ItemEndTime) = False Then
                                 iFindedGroupIndex = -1
                             End If
 
@@ -903,12 +897,12 @@ Friend Class DayViewPanel
                     End While
 
                     If iFindedGroupIndex = -1 Then
-                        Dim gh As List(Of Appointment) = New List(Of Appointment)
-                        gh.Add(obj)
-                        objArrAll.Add(gh)
+                        Dim newGroup As List(Of Appointment) = New List(Of Appointment)
+                        newGroup.Add(obj)
+                        objArrAll.Add(newGroup)
                     Else
-                        Dim ghA As List(Of Appointment) = CType(objArrAll.Item(iFindedGroupIndex), List(Of Appointment))
-                        ghA.Add(obj)
+                        Dim foundGroup As List(Of Appointment) = CType(objArrAll.Item(iFindedGroupIndex), List(Of Appointment))
+                        foundGroup.Add(obj)
                     End If
                 End If
 
@@ -916,17 +910,15 @@ Friend Class DayViewPanel
 
         Next
 
-        Dim i1 As Integer = 0
+        Dim iMaxGroupSize As Integer = 0
         For Each itemCrossedApp As List(Of Appointment) In objArrAll
-            If itemCrossedApp.Count > i1 Then
-                i1 = itemCrossedApp.Count
+            If itemCrossedApp.Count > iMaxGroupSize Then
+                iMaxGroupSize = itemCrossedApp.Count
             End If
         Next
 
         'Calculate max crossed appointment count 
-        Dim ghs As Integer = i1
-
-        Return ghs
+        Return iMaxGroupSize
     End Function
 
     ''' <summary>
@@ -1159,19 +1151,19 @@ Friend Class DayViewPanel
     Private Sub DrawTextLineWithWordWrap(ByVal g As Graphics, ByVal sSource As String, ByVal objFont As Font, ByVal objBrush As Brush, ByVal drawRect As Rectangle, ByRef iTopShift As Integer)
         Dim checkOutOfHeightRectangle As Boolean = True
         Dim i As Integer
-        Dim s, s1 As String
-        s1 = ""
+        Dim sRest, sLine As String
+        sLine = ""
         ' CType(vbCrLf, Char) keeps only the first character, so the split is on CR alone. Every
         ' later piece starts with an LF, which the next step drops. A piece after a lone CR loses
         ' its first real character.
-        For Each s In sSource.Split(CType(vbCrLf, Char))
+        For Each sRest In sSource.Split(CType(vbCrLf, Char))
 
             'Remove the line feed left after the split
-            If i > 0 And Not s = "" Then
-                s = s.Substring(1, s.Length - 1)
+            If i > 0 And Not sRest = "" Then
+                sRest = sRest.Substring(1, sRest.Length - 1)
             End If
 
-            While Not s = "" And checkOutOfHeightRectangle = True
+            While Not sRest = "" And checkOutOfHeightRectangle = True
 
                 Dim whileOriginalString As Boolean = True
                 Dim newWord As String = ""
@@ -1180,43 +1172,43 @@ Friend Class DayViewPanel
                 ' while the line still fits. The word that overflows stays in newWord for the next
                 ' line. For example, if "Project review" fits but "Project review meeting" does
                 ' not, the line is "Project review" and "meeting" carries over.
-                While Not s = "" And whileOriginalString = True
+                While Not sRest = "" And whileOriginalString = True
                     Dim whileWordsGlue As Boolean = True
 
-                    While Not s = "" And whileWordsGlue = True
-                        If (s.Substring(0, 1) <> " ") Then
-                            newWord = newWord + s.Substring(0, 1)
-                            s = s.Substring(1, s.Length - 1)
+                    While Not sRest = "" And whileWordsGlue = True
+                        If (sRest.Substring(0, 1) <> " ") Then
+                            newWord = newWord + sRest.Substring(0, 1)
+                            sRest = sRest.Substring(1, sRest.Length - 1)
                         Else
                             whileWordsGlue = False
-                            s = s.Substring(1, s.Length - 1)
+                            sRest = sRest.Substring(1, sRest.Length - 1)
                         End If
 
                     End While
 
-                    If (s1 <> "" And newWord <> "") Then
-                        s1 = s1 + " "
+                    If (sLine <> "" And newWord <> "") Then
+                        sLine = sLine + " "
                     End If
 
-                    Dim tempString As String = s1 + newWord
-                    Dim tempSize As SizeF = g.MeasureString(tempString, objFont)
+                    Dim sCandidate As String = sLine + newWord
+                    Dim tempSize As SizeF = g.MeasureString(sCandidate, objFont)
 
                     If tempSize.Width > drawRect.Width Then
                         'Cut string
-                        If tempString.Trim().IndexOf(" ") < 0 Then
-                            s1 = tempString
+                        If sCandidate.Trim().IndexOf(" ") < 0 Then
+                            sLine = sCandidate
                             newWord = ""
                         End If
 
                         whileOriginalString = False
                     Else
-                        s1 = tempString
+                        sLine = sCandidate
                         newWord = ""
                     End If
 
                 End While
 
-                Dim fltItemTitleWidth As SizeF = g.MeasureString(s1, objFont)
+                Dim fltItemTitleWidth As SizeF = g.MeasureString(sLine, objFont)
 
                 ' Stops all further lines once the current one would pass the bottom of the area.
                 If iTopShift + fltItemTitleWidth.Height > drawRect.Height Then
@@ -1233,8 +1225,8 @@ Friend Class DayViewPanel
                     If newWord <> "" Then
                         fltItemTitleWidth = g.MeasureString(newWord, objFont)
                         fltNextLineHeight = CInt(fltItemTitleWidth.Height)
-                    ElseIf s <> "" Then
-                        fltItemTitleWidth = g.MeasureString(s, objFont)
+                    ElseIf sRest <> "" Then
+                        fltItemTitleWidth = g.MeasureString(sRest, objFont)
                         fltNextLineHeight = CInt(fltItemTitleWidth.Height)
                     ElseIf i < sSource.Split(CType(vbCrLf, Char)).Length - 1 Then
                         fltItemTitleWidth = g.MeasureString(sSource.Split(CType(vbCrLf, Char))(i + 1), objFont)
@@ -1247,16 +1239,16 @@ Friend Class DayViewPanel
                     End If
 
                     'Draw string line
-                    DrawTextLine(g, s1, objFont, objBrush, drawRect, iTopShift, add_ellipsis)
+                    DrawTextLine(g, sLine, objFont, objBrush, drawRect, iTopShift, add_ellipsis)
                 End If
 
-                s1 = newWord
+                sLine = newWord
 
                 ' When the source line is used up but a word was carried, the word is fed back in
                 ' as the remaining text so it gets its own line.
-                If Not s1 = "" And s = "" Then
-                    s = s1
-                    s1 = ""
+                If Not sLine = "" And sRest = "" Then
+                    sRest = sLine
+                    sLine = ""
                 End If
 
             End While
@@ -1265,7 +1257,7 @@ Friend Class DayViewPanel
         Next
     End Sub
 
-    Private Function DrawTitleImage(ByVal g As Graphics, ByVal s1 As String, ByVal drawRect As Rectangle, ByVal objAppointment As Appointment)
+    Private Function DrawTitleImage(ByVal g As Graphics, ByVal sTitle As String, ByVal drawRect As Rectangle, ByVal objAppointment As Appointment)
         'Draw title image
         Dim drawTextRect As Rectangle = New Rectangle(drawRect.X, drawRect.Y + 2, drawRect.Width, drawRect.Height - 2)
 
@@ -1294,7 +1286,7 @@ Friend Class DayViewPanel
 
 
             If Not img Is Nothing Then
-                Dim fltItemTitleHeight As SizeF = g.MeasureString(s1, objDayView.ItemTitleFont)
+                Dim fltItemTitleHeight As SizeF = g.MeasureString(sTitle, objDayView.ItemTitleFont)
                 ' Scales the icon to the title line height, keeping its aspect. A 32 × 32 icon
                 ' with a 16 px title becomes 16 × 16.
                 Dim dblWHeight As Double = img.Height / fltItemTitleHeight.Height
@@ -1328,7 +1320,7 @@ Friend Class DayViewPanel
     Protected Overrides Sub OnMouseMove(ByVal e As System.Windows.Forms.MouseEventArgs)
         MyBase.OnMouseMove(e)
 
-        Dim iCursorType As Boolean = False
+        Dim isCursorSet As Boolean = False
 
         If Not objDayView Is Nothing Then
             Dim iTimeByPosition As Date = RecalcTimeByPosition(Me.PointToClient(MousePosition).Y, objDayView.DayViewDate)
@@ -1390,13 +1382,13 @@ Friend Class DayViewPanel
 
                             If (AppReadyToDrag(obj)) Then
                                 Me.Cursor = Cursors.SizeAll
-                                iCursorType = True
+                                isCursorSet = True
                             End If
 
                             If AppReadyToStretch(obj) > 0 Then
                                 'Mouse directly below the bottom appointment edge or contour bound for title area
                                 Me.Cursor = Cursors.SizeNS
-                                iCursorType = True
+                                isCursorSet = True
 
                             End If
                         End If
@@ -1470,7 +1462,7 @@ Friend Class DayViewPanel
             End If
         End If
 
-        If iCursorType = False Then
+        If isCursorSet = False Then
             Me.Cursor = Cursors.Default
         End If
     End Sub
@@ -1484,7 +1476,6 @@ Friend Class DayViewPanel
 
             If Not objDayView Is Nothing AndAlso Not objDayView.Appointments Is Nothing Then
                 'Check for appointment to drag
-                Dim iDraggingAppTop As Integer = Me.PointToClient(MousePosition).Y
                 ' The last hit in list order wins. Painting uses the same order, so this is the
                 ' appointment drawn on top.
                 For Each obj As Appointment In objDayView.Appointments
@@ -1590,7 +1581,6 @@ Friend Class DayViewPanel
         If Not objDayView Is Nothing AndAlso (objDayView.AllowItemDrag Or objDayView.AllowItemStretch) Then
             If Not objDayView.Appointments Is Nothing Then
                 'Check for appointment to drag
-                Dim iDraggingAppTop As Integer = Me.PointToClient(MousePosition).Y
                 For Each obj As Appointment In objDayView.Appointments
                     obj.IsReadyToDrag = False
 
@@ -1624,7 +1614,7 @@ Friend Class DayViewPanel
 
         If Not objDayView Is Nothing Then
             Dim iTimeByPosition As Date = RecalcTimeByPosition(Me.PointToClient(MousePosition).Y, objDayView.DayViewDate)
-            objDayView.RaiseMouseDownTimeEvent(iTimeByPosition, CInt(IIf(e.Button = MouseButtons.Left, 1, IIf(e.Button = MouseButtons.Right, 2, 4))), 0)
+            objDayView.RaiseMouseDownTimeEvent(iTimeByPosition, Utils.GetButtonValue(e.Button), 0)
             objDayView.RaiseMouseDownEvent(e, Utils.AreaCodes.DayViewPanel1)
 
             'REMOVE RED COLOR WHEN MOUSE DOWN
@@ -1737,11 +1727,8 @@ Friend Class DayViewPanel
 
             Dim iTimeByPosition As Date = RecalcTimeByPosition(Me.PointToClient(MousePosition).Y, objDayView.DayViewDate)
 
-            objDayView.RaiseMouseUpTimeEvent(iTimeByPosition, CInt(IIf(e.Button = MouseButtons.Left, 1, IIf(e.Button = MouseButtons.Right, 2, 4))), 0)
+            objDayView.RaiseMouseUpTimeEvent(iTimeByPosition, Utils.GetButtonValue(e.Button), 0)
             objDayView.RaiseMouseUpEvent(e, Utils.AreaCodes.DayViewPanel1)
-
-            Dim bRepaint_App As Boolean = False
-            Dim bIsAppReadyToMouseUpFinded As Boolean = False
 
             If Not objDayView.Appointments Is Nothing Then
                 Dim objAppToMouseUp As Appointment = Nothing
@@ -1754,8 +1741,6 @@ Friend Class DayViewPanel
                     If objDayView.AllowItemDrag Or objDayView.AllowItemStretch Then
 
                         If obj.IsStretchingToBottom Or obj.IsStretchingToTop Then
-                            Dim iDraggingAppTop As Integer = Me.PointToClient(MousePosition).Y
-
                             ' Converts the stretched edges back to times. Only the edge being
                             ' stretched changes, rounded to the snap, and only when both checks
                             ' pass. The flags are cleared either way, so a rejected stretch shows
@@ -1776,7 +1761,6 @@ Friend Class DayViewPanel
                             obj.IsReadyToDrag = False
                             obj.IsStretchingToBottom = False
                             obj.IsStretchingToTop = False
-                            bRepaint_App = True
                             objAppToMouseUp = obj
                         End If
                     End If
@@ -1792,7 +1776,6 @@ Friend Class DayViewPanel
 
                 If Not objAppToSelect Is Nothing Then
                     objDayView.RaiseItemMouseUpEvent(objAppToSelect, Utils.GetButtonValue(e.Button), 0, e.X, e.Y, False)
-                    bIsAppReadyToMouseUpFinded = True
                 End If
 
                 If Not objAppToMouseUp Is Nothing Then
@@ -2029,8 +2012,7 @@ Friend Class DayViewPanel
             isMouseDown = False
 
             If Not objDayView Is Nothing Then
-                Dim bRepaint_App As Boolean = False
-                Dim RaiseDragDropEvent As Boolean = False
+                Dim isDragDropRaised As Boolean = False
 
                 If objDayView.Appointments IsNot Nothing Then
                     Dim iAppDraggedIndex As Integer
@@ -2039,28 +2021,26 @@ Friend Class DayViewPanel
 
                         If objAppToDrop.IsDragging = True Or objAppToDrop.IsStretchingToBottom = True Or objAppToDrop.IsStretchingToTop = True Then
 
-                            ' newEndtime holds the new start and newStartTime the new end; the
-                            ' assignment at the end stores them that way round. The end keeps the
-                            ' original duration in ticks.
-                            Dim newEndtime As Date = RecalcTimeByPosition(objAppToDrop.Top, objAppToDrop.ItemStartTime)
+                            ' The end keeps the original duration in ticks.
+                            Dim newStartTime As Date = RecalcTimeByPosition(objAppToDrop.Top, objAppToDrop.ItemStartTime)
 
-                            Dim obVal As Long = objAppToDrop.ItemEndTime.Ticks - objAppToDrop.ItemStartTime.Ticks
-                            Dim newStartTime As Date = newEndtime.AddTicks(obVal)
+                            Dim iTicks As Long = objAppToDrop.ItemEndTime.Ticks - objAppToDrop.ItemStartTime.Ticks
+                            Dim newEndTime As Date = newStartTime.AddTicks(iTicks)
 
-                            If objDayView.IsNeedToSnapWhileDragging = False Or objDayView.CheckTimeSnap(objAppToDrop, newEndtime, newStartTime, False) = True Then
+                            If objDayView.IsNeedToSnapWhileDragging = False Or objDayView.CheckTimeSnap(objAppToDrop, newStartTime, newEndTime, False) = True Then
 
-                                newEndtime = Utils.RoundTimeToTimeSnap(Utils.SetNewTimeByTimeSnap(objAppToDrop.ItemStartTime, newEndtime, objDayView.TimeSnap), objDayView.TimeSnap)
+                                newStartTime = Utils.RoundTimeToTimeSnap(Utils.SetNewTimeByTimeSnap(objAppToDrop.ItemStartTime, newStartTime, objDayView.TimeSnap), objDayView.TimeSnap)
                                 If objDayView.IsNeedToSnapWhileDragging = False Then
-                                    newStartTime = objAppToDrop.ItemStartTime.AddTicks(obVal)
+                                    newEndTime = objAppToDrop.ItemStartTime.AddTicks(iTicks)
                                 Else
-                                    newStartTime = Utils.RoundTimeToTimeSnap(Utils.SetNewTimeByTimeSnap(objAppToDrop.ItemEndTime, newStartTime, objDayView.TimeSnap), objDayView.TimeSnap)
+                                    newEndTime = Utils.RoundTimeToTimeSnap(Utils.SetNewTimeByTimeSnap(objAppToDrop.ItemEndTime, newEndTime, objDayView.TimeSnap), objDayView.TimeSnap)
                                 End If
 
                                 ' DayView can veto the change. The times then go back to the saved
                                 ' ones.
-                                If objDayView.CheckDragStretchAppTimeChanges(objAppToDrop, newEndtime, newStartTime) Then
-                                    objAppToDrop.ItemStartTime = newEndtime
-                                    objAppToDrop.ItemEndTime = newStartTime
+                                If objDayView.CheckDragStretchAppTimeChanges(objAppToDrop, newStartTime, newEndTime) Then
+                                    objAppToDrop.ItemStartTime = newStartTime
+                                    objAppToDrop.ItemEndTime = newEndTime
                                 Else
                                     objAppToDrop.ItemStartTime = objAppToDrop.SavedStartTime
                                     objAppToDrop.ItemEndTime = objAppToDrop.SavedEndTime
@@ -2075,7 +2055,6 @@ Friend Class DayViewPanel
                             objAppToDrop.IsStretchingToTop = False
                             objAppToDrop.IsNewInDayView = False
                             objAppToDrop.DayViewSource = Nothing
-                            bRepaint_App = True
                             objDayView.Deselect()
                             Me.ExtPaint()
 
@@ -2087,10 +2066,10 @@ Friend Class DayViewPanel
 
                             ' The drop event is raised once per drop, even if several appointments
                             ' were flagged.
-                            If RaiseDragDropEvent = False Then
+                            If isDragDropRaised = False Then
                                 Dim objDropEventArgs As DragEventArgs = New DragEventArgs(objAppToDrop, qcdevent.KeyState, Me.PointToClient(MousePosition).X, Me.PointToClient(MousePosition).Y, DragDropEffects.All, DragDropEffects.All)
                                 objDayView.RaiseDragDropEvent(objDropEventArgs, False)
-                                RaiseDragDropEvent = True
+                                isDragDropRaised = True
                             End If
 
 

@@ -81,7 +81,7 @@ Partial Friend Class DayViewPanel2
         ' Without a DayView the panel stays plain white. Otherwise the white is replaced by
         ' the all-day back colour.
         g.Clear(Color.White)
-        Dim gCnv As Graphics
+        Dim gWindow As Graphics
 
         If Not objDayView Is Nothing Then
 
@@ -246,9 +246,9 @@ Partial Friend Class DayViewPanel2
         End If
         ' The output always goes to the window through its handle, not to e.Graphics. That is
         ' why ExtPaint can draw by calling OnPaint directly.
-        gCnv = Graphics.FromHwnd(Me.Handle)
-        gCnv.DrawImage(drawBitMap, 0, 0)
-        gCnv.Dispose()
+        gWindow = Graphics.FromHwnd(Me.Handle)
+        gWindow.DrawImage(drawBitMap, 0, 0)
+        gWindow.Dispose()
         g.Dispose()
         drawBitMap.Dispose()
     End Sub
@@ -261,7 +261,7 @@ Partial Friend Class DayViewPanel2
     ''' <param name="width">Rectangle width</param>
     ''' <param name="height">Rectangle height</param>
     ''' <param name="radius">Rectangle radius</param>
-    Private Function DrawRoundRect(ByVal g As Graphics, _
+    Private Sub DrawRoundRect(ByVal g As Graphics, _
                                    ByVal p As Pen, _
                                    ByVal x As Single, _
                                    ByVal y As Single, _
@@ -312,7 +312,7 @@ Partial Friend Class DayViewPanel2
             g.DrawLine(p, x + width - radius, y + height - 1, x + width - radius + 1, y + height - 1)
 
         End If
-    End Function
+    End Sub
 
     ''' <summary>Fill round rectangle</summary>
     ''' <param name="g">Drawing canvas</param>
@@ -322,7 +322,7 @@ Partial Friend Class DayViewPanel2
     ''' <param name="width">Rectangle width</param>
     ''' <param name="height">Rectangle height</param>
     ''' <param name="radius">Rectangle radius</param>
-    Private Function FillRoundRect(ByVal g As Graphics, _
+    Private Sub FillRoundRect(ByVal g As Graphics, _
                                    ByVal b As Brush, _
                                    ByVal x As Single, _
                                    ByVal y As Single, _
@@ -359,7 +359,7 @@ Partial Friend Class DayViewPanel2
         g.FillPath(b, gr)
 
         gr.Dispose()
-    End Function
+    End Sub
 
     ''' <summary>Draw appointment text</summary>
     ''' <param name="g">Drawing canvas</param>
@@ -368,7 +368,7 @@ Partial Friend Class DayViewPanel2
     Private Sub DrawAppointmentText(ByVal g As Graphics, _
                                     ByVal objAppointment As Appointment, _
                                     ByVal drawRect As Rectangle)
-        Dim objbwbrush As New SolidBrush(objAppointment.ItemTitleForeColor)
+        Dim objTitleTextBrush As New SolidBrush(objAppointment.ItemTitleForeColor)
         Dim objFontBrush As New SolidBrush(objAppointment.ItemForeColor)
 
         ' The title bounds are reset first, so a title that is not drawn leaves no click area
@@ -382,8 +382,8 @@ Partial Friend Class DayViewPanel2
             Dim objTitleFont As New Font(objDayView.ItemFont, FontStyle.Bold)
             Dim objTextFont As Font = objDayView.ItemFont
 
-            Dim s1 As String = objAppointment.ItemTitleString
-            Dim s2 As String = objAppointment.ItemText
+            Dim sItemTitle As String = objAppointment.ItemTitleString
+            Dim sItemText As String = objAppointment.ItemText
             Dim iTopShift As Integer = 2
             Dim objStringSize As SizeF
             Dim drawTitleRect As Rectangle
@@ -393,24 +393,24 @@ Partial Friend Class DayViewPanel2
                 ' the rest becomes the body. For example, "Lunch" CRLF "Room 4" gives title
                 ' "Lunch" and body "Room 4". A CRLF at position 0 makes the whole text the
                 ' title.
-                If s1 = "" Then
+                If sItemTitle = "" Then
                     If objAppointment.ItemText.IndexOf(vbCrLf) > 0 Then
-                        s1 = objAppointment.ItemText.Substring(0, objAppointment.ItemText.IndexOf(vbCrLf))
-                        s2 = objAppointment.ItemText.Substring(objAppointment.ItemText.IndexOf(vbCrLf) + vbCrLf.Length, _
+                        sItemTitle = objAppointment.ItemText.Substring(0, objAppointment.ItemText.IndexOf(vbCrLf))
+                        sItemText = objAppointment.ItemText.Substring(objAppointment.ItemText.IndexOf(vbCrLf) + vbCrLf.Length, _
                             objAppointment.ItemText.Length - objAppointment.ItemText.IndexOf(vbCrLf) - vbCrLf.Length)
                     Else
-                        s1 = objAppointment.ItemText
-                        s2 = ""
+                        sItemTitle = objAppointment.ItemText
+                        sItemText = ""
                     End If
                 End If
 
-                If s1 <> "" Then
-                    drawTitleRect = DrawTitleImage(g, s1, drawRect, objAppointment)
-                    objStringSize = g.MeasureString(s1, objTitleFont)
+                If sItemTitle <> "" Then
+                    drawTitleRect = DrawTitleImage(g, sItemTitle, drawRect, objAppointment)
+                    objStringSize = g.MeasureString(sItemTitle, objTitleFont)
                     ' A title too tall for the bar is not drawn, but its height is still
                     ' reserved above the body.
                     If objStringSize.Height < drawRect.Height - 2 Then
-                        DrawTextLine(g, s1, objTitleFont, objbwbrush, drawTitleRect, iTopShift)
+                        DrawTextLine(g, sItemTitle, objTitleFont, objTitleTextBrush, drawTitleRect, iTopShift)
                         objAppointment.TitleLeft = drawTitleRect.X
                         objAppointment.TitleTop = drawTitleRect.Y
                         objAppointment.TitleWidth = drawTitleRect.Width
@@ -425,10 +425,10 @@ Partial Friend Class DayViewPanel2
                 End If
             End If
 
-            If s2 <> "" Then
-                objStringSize = g.MeasureString(s2, objTitleFont)
+            If sItemText <> "" Then
+                objStringSize = g.MeasureString(sItemText, objTitleFont)
                 If objStringSize.Height < drawRect.Height - iTopShift Then
-                    DrawTextLineWithWordWrap(g, s2, objTextFont, objFontBrush, _
+                    DrawTextLineWithWordWrap(g, sItemText, objTextFont, objFontBrush, _
                         drawRect, iTopShift)
                 End If
             End If
@@ -437,10 +437,10 @@ Partial Friend Class DayViewPanel2
             Dim objTextTitleFont As Font = objDayView.ItemTitleFont
             Dim objTextTextFont As Font = objDayView.ItemFont
 
-            Dim s2 As String
-            s2 = CStr(IIf(objAppointment.ItemTitleString <> "", objAppointment.ItemTitleString, objAppointment.ItemText))
+            Dim sItemText As String
+            sItemText = CStr(IIf(objAppointment.ItemTitleString <> "", objAppointment.ItemTitleString, objAppointment.ItemText))
             Dim objStringSize As SizeF
-            objStringSize = g.MeasureString(s2, objTextTitleFont)
+            objStringSize = g.MeasureString(sItemText, objTextTitleFont)
 
             ' For a selected item, the fonts are made bold, or grown by 1 point if they are
             ' already bold. For example, regular 8 pt becomes bold 8 pt, and bold 8 pt becomes
@@ -476,17 +476,12 @@ Partial Friend Class DayViewPanel2
                 Dim drawTitleRect As Rectangle
 
                 ' The title back colour fills the whole bar, not just the title line.
-                Dim objbcbrush As New SolidBrush(objAppointment.ItemTitleBackColor)
-                Dim drawRect1 As Rectangle = New Rectangle( _
-                    drawRect.X, _
-                    drawRect.Y, _
-                    drawRect.Width, _
-                    drawRect.Height)
-                g.FillRectangle(objbcbrush, drawRect1)
-                objbcbrush.Dispose()
+                Dim objTitleBackBrush As New SolidBrush(objAppointment.ItemTitleBackColor)
+                g.FillRectangle(objTitleBackBrush, drawRect)
+                objTitleBackBrush.Dispose()
 
-                drawTitleRect = DrawTitleImage(g, s2, drawRect, objAppointment)
-                DrawTextLine(g, s2, objTextTitleFont, objbwbrush, drawTitleRect, iTopShift)
+                drawTitleRect = DrawTitleImage(g, sItemText, drawRect, objAppointment)
+                DrawTextLine(g, sItemText, objTextTitleFont, objTitleTextBrush, drawTitleRect, iTopShift)
                 ' Adds 4 pixels of space between the title and the body, on top of the title
                 ' line's own height.
                 iTopShift += 4
@@ -496,10 +491,10 @@ Partial Friend Class DayViewPanel2
                 objAppointment.TitleHeight = CInt(objStringSize.Height)
             End If
 
-            s2 = objAppointment.ItemText
-            objStringSize = g.MeasureString(s2, objTextTextFont)
+            sItemText = objAppointment.ItemText
+            objStringSize = g.MeasureString(sItemText, objTextTextFont)
             If objStringSize.Height <= drawRect.Height - iTopShift Then
-                DrawTextLineWithWordWrap(g, s2, objTextTextFont, objFontBrush, _
+                DrawTextLineWithWordWrap(g, sItemText, objTextTextFont, objFontBrush, _
                         drawRect, iTopShift)
 
             End If
@@ -510,7 +505,7 @@ Partial Friend Class DayViewPanel2
             End If
         End If
 
-        objbwbrush.Dispose()
+        objTitleTextBrush.Dispose()
         objFontBrush.Dispose()
     End Sub
 
@@ -578,68 +573,68 @@ Partial Friend Class DayViewPanel2
         ' Wraps sSource at spaces inside drawRect, one centred line at a time, starting at
         ' iTopShift. Text that runs out of room ends with "...". iTopShift is advanced by each
         ' line drawn.
-        Dim bFirst As Boolean = True
+        Dim bHasRoom As Boolean = True
         Dim i As Integer
         Dim objStringSize As SizeF
         Dim sLines() As String
 
-        Dim s2 As String = ""
+        Dim sLine As String = ""
         sLines = sSource.Split(CType(vbCr, Char))
         For i = 0 To sLines.Length - 1
-            Dim s1 As String = sLines(i)
+            Dim sRest As String = sLines(i)
             ' Line breaks are expected as CRLF: the text is split on CR, so every later piece
             ' still starts with the LF, and that first character is dropped here.
-            If i > 0 And s1 <> "" Then s1 = s1.Substring(1, s1.Length - 1)
-            Do While s1 <> "" And bFirst
+            If i > 0 And sRest <> "" Then sRest = sRest.Substring(1, sRest.Length - 1)
+            Do While sRest <> "" And bHasRoom
                 Dim bContinue As Boolean = True
-                Dim s3 As String = ""
-                ' Builds one output line word by word. s1 holds the unread rest of the
-                ' paragraph, s2 the line built so far, and s3 the word being added.
-                Do While s1 <> "" And bContinue
+                Dim newWord As String = ""
+                ' Builds one output line word by word. sRest holds the unread rest of the
+                ' paragraph, sLine the line built so far, and newWord the word being added.
+                Do While sRest <> "" And bContinue
                     Dim bGo As Boolean = True
-                    Do While s1 <> "" And bGo
-                        If s1.Substring(0, 1) <> " " Then
-                            s3 &= s1.Substring(0, 1)
+                    Do While sRest <> "" And bGo
+                        If sRest.Substring(0, 1) <> " " Then
+                            newWord &= sRest.Substring(0, 1)
                         Else
                             bGo = False
                         End If
-                        s1 = s1.Substring(1, s1.Length - 1)
+                        sRest = sRest.Substring(1, sRest.Length - 1)
                     Loop
-                    If s2 <> "" And s3 <> "" Then s2 &= " "
-                    Dim s4 As String = s2 & s3
-                    objStringSize = g.MeasureString(s4, objFont)
+                    If sLine <> "" And newWord <> "" Then sLine &= " "
+                    Dim sCandidate As String = sLine & newWord
+                    objStringSize = g.MeasureString(sCandidate, objFont)
                     If objStringSize.Width > drawRect.Width Then
                         ' A single word wider than the rectangle is still accepted as a whole
                         ' line, so that the loop always moves on. DrawTextLine later trims it
                         ' and adds an ellipsis.
-                        If s4.Trim.IndexOf(" ") < 0 Then
-                            s2 = s4
-                            s3 = ""
+                        If sCandidate.Trim.IndexOf(" ") < 0 Then
+                            sLine = sCandidate
+                            newWord = ""
                         End If
-                        ' The word that did not fit stays in s3 and starts the next line.
+                        ' The word that did not fit stays in newWord and starts the next line.
                         bContinue = False
                     Else
-                        s2 = s4
-                        s3 = ""
+                        sLine = sCandidate
+                        newWord = ""
                     End If
                 Loop
 
-                objStringSize = g.MeasureString(s2, objFont)
-                ' Once a line no longer fits vertically, bFirst stays False. That stops this
+                objStringSize = g.MeasureString(sLine, objFont)
+                ' Once a line no longer fits vertically, bHasRoom stays False. That stops this
                 ' paragraph and, through the loop condition, every later paragraph as well.
                 If objStringSize.Height + iTopShift > drawRect.Height Then
-                    bFirst = False
+                    bHasRoom = False
                 Else
                     ' Looks one line ahead, at the carried word, the unread rest or the next
                     ' paragraph, to decide whether this is the last line that fits and so must
                     ' end with "...".
                     Dim iFirstLineHeight As Integer = 0
-                    If s3 <> "" Then
-                        objStringSize = g.MeasureString(s3, objFont)
+                    If newWord <> "" Then
+                        objStringSize = g.MeasureString(newWord, objFont)
 
                         iFirstLineHeight = CInt(objStringSize.Height)
-                    ElseIf s1 <> "" Then
-                        objStringSize = g.MeasureString(s1, objFont)
+                    ElseIf sRest <> "" Then
+                        objStringSize = g.MeasureString(sRest, objFont)
 
                         iFirstLineHeight = CInt(objStringSize.Height)
                     ElseIf i < sLines.Length - 1 Then
@@ -652,15 +647,15 @@ Partial Friend Class DayViewPanel2
                     If iTopShift + objStringSize.Height + iFirstLineHeight > drawRect.Height Then
                         bNeedToAddEllipsis = True
                     End If
-                    DrawTextLine(g, s2, objFont, objBrush, drawRect, iTopShift, bNeedToAddEllipsis)
+                    DrawTextLine(g, sLine, objFont, objBrush, drawRect, iTopShift, bNeedToAddEllipsis)
                 End If
                 ' The carried word becomes the start of the next line. If nothing else is left
-                ' in the paragraph, it is moved back into s1 so the outer loop runs once more
+                ' in the paragraph, it is moved back into sRest so the outer loop runs once more
                 ' for it.
-                s2 = s3
-                If s2 <> "" And s1 = "" Then
-                    s1 = s2
-                    s2 = ""
+                sLine = newWord
+                If sLine <> "" And sRest = "" Then
+                    sRest = sLine
+                    sLine = ""
                 End If
             Loop
         Next
@@ -668,12 +663,12 @@ Partial Friend Class DayViewPanel2
 
     ''' <summary>Draw appointment title image</summary>
     ''' <param name="g">Drawing canvas</param>
-    ''' <param name="s1">Drawing string</param>
+    ''' <param name="sTitle">Drawing string</param>
     ''' <param name="drawRect">Drawing rectangle</param>
     ''' <param name="objAppointment">Reference to Appointment object</param>
     ''' <returns>Updated drawRect rectangle</returns>
     Private Function DrawTitleImage(ByVal g As Graphics, _
-                                    ByVal s1 As String, _
+                                    ByVal sTitle As String, _
                                     ByVal drawRect As Rectangle, _
                                     ByVal objAppointment As Appointment)
         Dim drawTitleRect As New Rectangle( _
@@ -704,7 +699,7 @@ Partial Friend Class DayViewPanel2
                 End If
                 If Not objImage Is Nothing Then
                     Dim objTitleSize As SizeF
-                    objTitleSize = g.MeasureString(s1, objDayView.ItemTitleFont)
+                    objTitleSize = g.MeasureString(sTitle, objDayView.ItemTitleFont)
 
                     ' The icon is scaled to the height of the title text and keeps its aspect
                     ' ratio. For example, a 32x32 image with a 16-pixel title gives div 2 and
@@ -749,7 +744,6 @@ Partial Friend Class DayViewPanel2
         Dim oCurApp As Appointment = Nothing
         If Not objDayView Is Nothing Then
             If Not objDayView.Appointments Is Nothing Then
-                Dim iY As Integer = Me.PointToClient(MousePosition).Y
                 ' The loop does not stop at the first match, so the last appointment under the
                 ' cursor wins.
                 For Each oAppointment As Appointment In objDayView.Appointments
@@ -790,7 +784,6 @@ Partial Friend Class DayViewPanel2
         Dim oCurApp As Appointment = Nothing
         If Not objDayView Is Nothing Then
             If Not objDayView.Appointments Is Nothing Then
-                Dim iY As Integer = Me.PointToClient(MousePosition).Y
                 For Each oAppointment As Appointment In objDayView.Appointments
                     If AppReadyToDrag(oAppointment, True) Then
                         oCurApp = oAppointment
@@ -871,7 +864,6 @@ Partial Friend Class DayViewPanel2
                     objAppointment.ItemIsAllDayApp = True
                     Utils.iMouseY = 0
                 End If
-                Dim bIsRound As Boolean = True
                 Dim bIsNeedToPaintProxy As Boolean = True
                 ' The item belongs to another DayView. It is moved here only when this view
                 ' accepts drops and the other allows drags, or when this view is the one it
@@ -939,7 +931,6 @@ Partial Friend Class DayViewPanel2
         If Not objDayView Is Nothing Then
             objDayView.RaiseMouseDownEvent(e, Utils.AreaCodes.DayViewPanel2)
 
-            Dim bIsProcessed As Boolean = False
             If Not objDayView.Appointments Is Nothing Then
                 Dim posy As Integer = Me.PointToClient(MousePosition).Y
                 Dim objAppReadyToDrag As Appointment = Nothing
@@ -954,7 +945,6 @@ Partial Friend Class DayViewPanel2
                     End If
                     If AppReadyToDrag(objAppointment, False) Then
                         objDayView.RaiseItemMouseDownEvent(objAppointment, Utils.GetButtonValue(e.Button), 0, e.X, e.Y, True)
-                        bIsProcessed = True
                     End If
                     If objAppointment.IsReadyToDrag Then Exit For
                 Next
@@ -978,7 +968,6 @@ Partial Friend Class DayViewPanel2
         If Not objDayView Is Nothing Then
             objDayView.RaiseMouseUpEvent(e, Utils.AreaCodes.DayViewPanel2)
 
-            Dim bIsProcessed As Boolean = False
             If Not objDayView.Appointments Is Nothing Then
                 Dim objAppReadyToDrag As Appointment = Nothing
                 For Each objAppointment As Appointment In objDayView.Appointments
@@ -989,7 +978,6 @@ Partial Friend Class DayViewPanel2
 
                 If Not objAppReadyToDrag Is Nothing Then
                     objDayView.RaiseItemMouseUpEvent(objAppReadyToDrag, Utils.GetButtonValue(e.Button), 0, e.X, e.Y, True)
-                    bIsProcessed = True
                 End If
             End If
         End If
@@ -1008,10 +996,8 @@ Partial Friend Class DayViewPanel2
             Dim bIsProcessed As Boolean = False
             If Not objDayView.Appointments Is Nothing Then
                 Dim objAppToDrag As Appointment = Nothing
-                Dim bYes As Boolean = False
                 For Each oAppointment As Appointment In objDayView.Appointments
                     If objDayView.AllowItemDrag Or objDayView.AllowItemStretch Then
-                        Dim posy As Integer = Me.PointToClient(MousePosition).Y
 
                         ' A marked item becomes a dragging item only while the button is still
                         ' down. That flag is set in OnMouseDown and cleared by mouse up, drop
@@ -1048,12 +1034,9 @@ Partial Friend Class DayViewPanel2
                     End If
                 Next
                 If Not objAppToDrag Is Nothing Then
-                    bYes = True
                     ' DoDragDrop does not return until the drag ends. The panel is then
                     ' repainted to show the final layout.
                     DoDragDrop(objAppToDrag, DragDropEffects.All)
-                End If
-                If bYes Then
                     ExtPaint()
                 End If
             End If
@@ -1088,8 +1071,7 @@ Partial Friend Class DayViewPanel2
             isMouseDown = False
 
             If Not objDayView Is Nothing Then
-                Dim bIsProcessed As Boolean = False
-                Dim bIsDragDrop2 As Boolean = False
+                Dim isDragDropRaised As Boolean = False
                 If Not objDayView.Appointments Is Nothing Then
                     Dim i As Integer
                     Dim objAppointment As Appointment
@@ -1101,7 +1083,6 @@ Partial Friend Class DayViewPanel2
                             objAppointment.IsStretchingToTop = False
                             objAppointment.IsNewInDayView = False
                             objAppointment.DayViewSource = Nothing
-                            bIsProcessed = True
 
                             ' On drop, the temporary times are committed. Only timed items are
                             ' rounded to the time snap; all-day items keep their times
@@ -1119,7 +1100,7 @@ Partial Friend Class DayViewPanel2
 
                             ' Only one DragDrop event is raised per drop, even if several
                             ' items were flagged as dragging.
-                            If Not bIsDragDrop2 Then
+                            If Not isDragDropRaised Then
                                 Dim e As New DragEventArgs( _
                                     objAppointment, _
                                     qcdevent.KeyState, _
@@ -1131,7 +1112,7 @@ Partial Friend Class DayViewPanel2
 
                                 objDayView.RaiseDragDropEvent(e, True)
 
-                                bIsDragDrop2 = True
+                                isDragDropRaised = True
                             End If
                         End If
                     Next
@@ -1143,8 +1124,8 @@ Partial Friend Class DayViewPanel2
             Dim posy As Integer = Me.PointToClient(MousePosition).Y
 
             ' With AllowDrag off, the No cursor is shown once the cursor leaves this panel.
-            ' The allowed area also extends below the panel by DayViewPanel1Heght.
-            If Not objDayView.AllowDrag And (posx > Me.Width Or posx < 0 Or posy >= Me.Height + objDayView.DayViewPanel1Heght Or posy < 0) Then
+            ' The allowed area also extends below the panel by DayViewPanel1Height.
+            If Not objDayView.AllowDrag And (posx > Me.Width Or posx < 0 Or posy >= Me.Height + objDayView.DayViewPanel1Height Or posy < 0) Then
                 System.Windows.Forms.Application.OpenForms(0).Cursor = Cursors.No
             End If
         End If
