@@ -582,7 +582,7 @@ Partial Public Class DayView
 
 #End Region
 
-#Region "All day ppointments properties"
+#Region "All day appointments properties"
 
     ''' <summary>
     ''' Returns or sets the visibility of the allday appointments
@@ -822,7 +822,7 @@ Partial Public Class DayView
         End Set
     End Property
 
-    Friend ReadOnly Property DayViewPanel1Heght() As Integer
+    Friend ReadOnly Property DayViewPanel1Height() As Integer
         Get
             Return DayViewPanel1.Height
         End Get
@@ -1127,10 +1127,10 @@ Partial Public Class DayView
     ''' Writes go into the list returned by the parameterless HourCaption overload. The index is
     ''' the hour of day, and an index at or beyond the list's count is ignored without error.
     ''' </summary>
-    Public WriteOnly Property HourCaption(ByVal appIndex As Short) As String
+    Public WriteOnly Property HourCaption(ByVal iHour As Short) As String
         Set(ByVal Value As String)
-            If Not (HourCaption() Is Nothing) AndAlso HourCaption().Count > appIndex Then
-                HourCaption().Item(appIndex) = Value
+            If Not (HourCaption() Is Nothing) AndAlso HourCaption().Count > iHour Then
+                HourCaption().Item(iHour) = Value
             End If
         End Set
     End Property

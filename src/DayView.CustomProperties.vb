@@ -65,10 +65,7 @@ Partial Public Class DayView
     <Browsable(False), Description("")> _
      Public Shadows Property ForeColor() As System.Drawing.Color
         Get
-            ' Dumcolor is never assigned, so ForeColor always returns the default Color, which is
-            ' Color.Empty.
-            Dim Dumcolor As System.Drawing.Color
-            Return Dumcolor
+            Return Color.Empty
         End Get
         Set(ByVal value As System.Drawing.Color)
 

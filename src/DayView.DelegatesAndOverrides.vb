@@ -226,22 +226,19 @@ Partial Public Class DayView
 	Public Function Clone() As Object Implements System.ICloneable.Clone
 		Try
 			Dim objDV As New DayView
-			Dim PI() As PropertyInfo = Me.GetType().GetProperties()
-			For Each Pi2 As PropertyInfo In PI
+			For Each objProperty As PropertyInfo In Me.GetType().GetProperties()
 				Dim bIsCloneable As Boolean = False
-				For Each attr2 As Attribute In Pi2.GetCustomAttributes(False)
-					If TypeOf attr2 Is Cloneable Then
-						Dim enActiveAttrib As Cloneable = CType(attr2, Cloneable)
-						bIsCloneable = enActiveAttrib.IsCloneable
+				For Each objAttribute As Attribute In objProperty.GetCustomAttributes(False)
+					If TypeOf objAttribute Is Cloneable Then
+						bIsCloneable = CType(objAttribute, Cloneable).IsCloneable
 					End If
 				Next
-				If bIsCloneable = True And Pi2.CanRead = True And Pi2.CanWrite = True Then
+				If bIsCloneable = True And objProperty.CanRead = True And objProperty.CanWrite = True Then
 					' A property that fails to copy is skipped, so one bad property does not abort
 					' the whole clone. This includes a property that exists only on a derived
 					' type, which cannot be set on the new DayView.
 					Try
-						Dim val As Object = Pi2.GetValue(Me, Nothing)
-						Pi2.SetValue(objDV, val, Nothing)
+						objProperty.SetValue(objDV, objProperty.GetValue(Me, Nothing), Nothing)
 					Catch
 					End Try
 				End If
@@ -298,17 +295,17 @@ Partial Public Class DayView
     End Sub
 
     Private Sub DayViewPanel2_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DayViewPanel2.Resize
-        Dim minuteSnap As Integer
-        minuteSnap = Fix(HourHeightReal * 15 / 60)
+        Dim quarterHourHeight As Integer
+        quarterHourHeight = Fix(HourHeightReal * 15 / 60)
         ' VB "/" divides as Double, and the result is rounded on assignment to the Integer
-        ' Maximum. minuteSnap is the pixel height of 15 minutes. For example, with HourHeightReal
-        ' 48, minuteSnap is 12. With VisibleHoursCount 24 there are 96 quarter-hours; a
+        ' Maximum. quarterHourHeight is the pixel height of 15 minutes: with HourHeightReal
+        ' 48 it is 12. With VisibleHoursCount 24 there are 96 quarter-hours; a
         ' DayViewHeight2 of 480 holds 40 of them, leaving 56. That 56 is then scaled by 15 divided
         ' by the integer value of MarkersTick, so a MarkersTick that converts to 15 gives Maximum
         ' 56.
         ' A negative result means every visible hour already fits in the panel, so the bar is
         ' pinned to a single position at zero.
-        VScrollBar1.Maximum = Math.Max(0, (Fix(VisibleHoursCount * 60 / 15) - Fix(DayViewHeight2 / minuteSnap)) * 15 / Convert.ToInt32(MarkersTick))
+        VScrollBar1.Maximum = Math.Max(0, (Fix(VisibleHoursCount * 60 / 15) - Fix(DayViewHeight2 / quarterHourHeight)) * 15 / Convert.ToInt32(MarkersTick))
         ' Clamp the stored position into the new range before assigning it, because
         ' ScrollBar.Value throws ArgumentOutOfRangeException outside Minimum..Maximum. The stored
         ' value is also corrected so that later reads agree with the bar.

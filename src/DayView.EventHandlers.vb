@@ -135,8 +135,7 @@ Partial Public Class DayView
     Friend Sub RaiseAllDayHeightChangedEvent()
         ' AllDayHeightChanged is suppressed while the block flag is set.
         If bIsAllDayHeightChangedBlocked = False Then
-            Dim eve As New System.EventArgs
-            RaiseEvent AllDayHeightChanged(Me, eve)
+            RaiseEvent AllDayHeightChanged(Me, New System.EventArgs)
         End If
     End Sub
     Private Sub VScrollBar1_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles VScrollBar1.Scroll
@@ -174,13 +173,13 @@ Partial Public Class DayView
             Dim maxTotalTicks As Integer = (VisibleHoursCount * 60) / CInt(MarkersTick)
             ' This is the pixel height of a quarter hour. With HourHeightReal = 40 it is 40*15/60
             ' = 10.
-            Dim tickHeight As Integer = System.Math.Truncate(HourHeightReal * 15 / 60)
+            Dim quarterHourHeight As Integer = System.Math.Truncate(HourHeightReal * 15 / 60)
             ' The maximum is the number of quarter hours in the day minus those that fit in the
             ' visible height, converted back to marker ticks. With 96 quarters and a 400-pixel
             ' area (40 quarters) it is 56 for 15-minute markers, or (96-40)*15/30 = 28 for
             ' 30-minute markers.
             ' When the whole day fits, the scroll range collapses to zero.
-            VScrollBar1.Maximum = System.Math.Max(0, System.Math.Truncate((System.Math.Truncate(maxTotalTicks * CInt(MarkersTick) / 15) - System.Math.Truncate(DayViewHeight2 / tickHeight)) * 15 / CInt(MarkersTick)))
+            VScrollBar1.Maximum = System.Math.Max(0, System.Math.Truncate((System.Math.Truncate(maxTotalTicks * CInt(MarkersTick) / 15) - System.Math.Truncate(DayViewHeight2 / quarterHourHeight)) * 15 / CInt(MarkersTick)))
             ' The stored value is clamped before it is assigned because setting Value outside
             ' Minimum..Maximum throws ArgumentOutOfRangeException.
             If iScrollValue > VScrollBar1.Maximum Then

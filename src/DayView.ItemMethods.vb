@@ -3,58 +3,58 @@ Imports System.Text
 Partial Public Class DayView
     Inherits UserControl
 
-    Public Sub set_ItemBackColor(ByVal appIndex As Short, ByVal param0 As String)
+    Public Sub set_ItemBackColor(ByVal appIndex As Short, ByVal Value As String)
         ' An index at or beyond Count is ignored without an error. The same guard is used by every
         ' per-item accessor below.
         If Not arrAppointments Is Nothing AndAlso arrAppointments.Count > appIndex Then
             ' Color.FromName does not throw on an unknown name. It returns a colour whose ARGB
             ' components are all zero.
-            arrAppointments.Item(appIndex).ItemBackColor = Color.FromName(param0)
+            arrAppointments.Item(appIndex).ItemBackColor = Color.FromName(Value)
         End If
     End Sub
-    Public Sub set_ItemBackColor2(ByVal appIndex As Short, ByVal param0 As String)
+    Public Sub set_ItemBackColor2(ByVal appIndex As Short, ByVal Value As String)
         If Not arrAppointments Is Nothing AndAlso arrAppointments.Count > appIndex Then
-            arrAppointments.Item(appIndex).ItemBackColor2 = Color.FromName(param0)
+            arrAppointments.Item(appIndex).ItemBackColor2 = Color.FromName(Value)
         End If
     End Sub
-    Public Sub set_ItemBorderColor(ByVal appIndex As Short, ByVal param0 As String)
+    Public Sub set_ItemBorderColor(ByVal appIndex As Short, ByVal Value As String)
         If Not arrAppointments Is Nothing AndAlso arrAppointments.Count > appIndex Then
-            arrAppointments.Item(appIndex).ItemBorderColor = Color.FromName(param0)
+            arrAppointments.Item(appIndex).ItemBorderColor = Color.FromName(Value)
         End If
     End Sub
-    Public Sub set_ItemCategory(ByVal appIndex As Short, ByVal param0 As String)
+    Public Sub set_ItemCategory(ByVal appIndex As Short, ByVal Value As String)
         If Not arrAppointments Is Nothing AndAlso arrAppointments.Count > appIndex Then
-            arrAppointments.Item(appIndex).ItemCategory = param0
+            arrAppointments.Item(appIndex).ItemCategory = Value
         End If
     End Sub
-    Public Sub set_ItemClass(ByVal appIndex As Short, ByVal param0 As String)
+    Public Sub set_ItemClass(ByVal appIndex As Short, ByVal Value As String)
         If Not arrAppointments Is Nothing AndAlso arrAppointments.Count > appIndex Then
-            arrAppointments.Item(appIndex).ItemClass = param0
+            arrAppointments.Item(appIndex).ItemClass = Value
         End If
     End Sub
-    Public Sub set_ItemDate(ByVal appIndex As Short, ByVal param0 As Date)
+    Public Sub set_ItemDate(ByVal appIndex As Short, ByVal Value As Date)
         If Not arrAppointments Is Nothing AndAlso arrAppointments.Count > appIndex Then
-            arrAppointments.Item(appIndex).ItemDate = param0
+            arrAppointments.Item(appIndex).ItemDate = Value
         End If
     End Sub
-    Public Sub set_ItemDTStamp(ByVal appIndex As Short, ByVal param0 As String)
+    Public Sub set_ItemDTStamp(ByVal appIndex As Short, ByVal Value As String)
         If Not arrAppointments Is Nothing AndAlso arrAppointments.Count > appIndex Then
-            arrAppointments.Item(appIndex).ItemDTStamp = param0
+            arrAppointments.Item(appIndex).ItemDTStamp = Value
         End If
     End Sub
-    Public Sub set_ItemEndTime(ByVal appIndex As Short, ByVal param0 As Date)
+    Public Sub set_ItemEndTime(ByVal appIndex As Short, ByVal Value As Date)
         ' The snap rounding happens before any check, so the work-day test, the overlap test and
         ' the stored value all use the rounded time, not the one the caller passed.
-        param0 = RoundTimeToTimeSnap(param0, TimeSnap)
+        Value = RoundTimeToTimeSnap(Value, TimeSnap)
         If Not arrAppointments Is Nothing AndAlso arrAppointments.Count > appIndex Then
             Dim bProceed As Boolean = True
             If StopItemWorkDay Then
                 ' Only TimeOfDay is compared, so the date parts of the work-day settings are
                 ' ignored. An end exactly equal to the work-day end is allowed. The end time is
                 ' passed as both bounds of the second range in the lunch-break test.
-                If param0.TimeOfDay < WorkDayStartDateTime.TimeOfDay Or _
-                    param0.TimeOfDay > WorkDayEndDateTime.TimeOfDay Or _
-                    IsOverlappingTimes(LunchBreakStartDateTime, LunchBreakEndDateTime, param0, param0) Then
+                If Value.TimeOfDay < WorkDayStartDateTime.TimeOfDay Or _
+                    Value.TimeOfDay > WorkDayEndDateTime.TimeOfDay Or _
+                    IsOverlappingTimes(LunchBreakStartDateTime, LunchBreakEndDateTime, Value, Value) Then
                     bProceed = False
                     Dim args As New ItemEndTimeOutsideWorkDayEventArgs
                     args.appIndex = appIndex
@@ -78,7 +78,7 @@ Partial Public Class DayView
                             If appExisting.ItemDate.Date = appMoved.ItemDate.Date And Not appExisting.ItemIsAllDayApp Then
                                 ' The moved item is tested with its current start and the proposed
                                 ' end, so this setter only checks stretching or shrinking the end.
-                                bProceed = Not IsOverlappingTimes(appExisting.ItemStartTime, appExisting.ItemEndTime, appMoved.ItemStartTime, param0)
+                                bProceed = Not IsOverlappingTimes(appExisting.ItemStartTime, appExisting.ItemEndTime, appMoved.ItemStartTime, Value)
                                 If Not bProceed Then
                                     Dim args As New ItemEndTimeOverlapEventArgs
                                     args.appIndex = appIndex
@@ -93,47 +93,47 @@ Partial Public Class DayView
             ' A rejected edit leaves the stored value unchanged and throws nothing. Callers learn
             ' of the rejection only through the events above.
             If bProceed Then
-                arrAppointments.Item(appIndex).ItemEndTime = param0
+                arrAppointments.Item(appIndex).ItemEndTime = Value
                 Dim args As New ItemChangedEventArgs
                 args.appField = ChangedPart.EndTime
                 args.appIndex = appIndex
             End If
         End If
     End Sub
-    Public Sub set_ItemForeColor(ByVal appIndex As Short, ByVal param0 As String)
+    Public Sub set_ItemForeColor(ByVal appIndex As Short, ByVal Value As String)
         If Not arrAppointments Is Nothing AndAlso arrAppointments.Count > appIndex Then
-            arrAppointments.Item(appIndex).ItemForeColor = Color.FromName(param0)
+            arrAppointments.Item(appIndex).ItemForeColor = Color.FromName(Value)
         End If
     End Sub
-    Public Sub set_ItemLocation(ByVal appIndex As Short, ByVal param0 As String)
+    Public Sub set_ItemLocation(ByVal appIndex As Short, ByVal Value As String)
         If Not arrAppointments Is Nothing AndAlso arrAppointments.Count > appIndex Then
-            arrAppointments.Item(appIndex).ItemLocation = param0
+            arrAppointments.Item(appIndex).ItemLocation = Value
         End If
     End Sub
-    Public Sub set_ItemOrganizer(ByVal appIndex As Short, ByVal param0 As String)
+    Public Sub set_ItemOrganizer(ByVal appIndex As Short, ByVal Value As String)
         If Not arrAppointments Is Nothing AndAlso arrAppointments.Count > appIndex Then
-            arrAppointments.Item(appIndex).ItemOrganizer = param0
+            arrAppointments.Item(appIndex).ItemOrganizer = Value
         End If
     End Sub
-    Public Sub set_ItemPriority(ByVal appIndex As Short, ByVal param0 As String)
+    Public Sub set_ItemPriority(ByVal appIndex As Short, ByVal Value As String)
         If Not arrAppointments Is Nothing AndAlso arrAppointments.Count > appIndex Then
-            arrAppointments.Item(appIndex).ItemPriority = param0
+            arrAppointments.Item(appIndex).ItemPriority = Value
         End If
     End Sub
-    Public Sub set_ItemSequence(ByVal appIndex As Short, ByVal param0 As String)
+    Public Sub set_ItemSequence(ByVal appIndex As Short, ByVal Value As String)
         If Not arrAppointments Is Nothing AndAlso arrAppointments.Count > appIndex Then
-            arrAppointments.Item(appIndex).ItemSequence = param0
+            arrAppointments.Item(appIndex).ItemSequence = Value
         End If
     End Sub
-    Public Sub set_ItemStartTime(ByVal appIndex As Short, ByVal param0 As Date)
-        param0 = RoundTimeToTimeSnap(param0, TimeSnap)
+    Public Sub set_ItemStartTime(ByVal appIndex As Short, ByVal Value As Date)
+        Value = RoundTimeToTimeSnap(Value, TimeSnap)
         If Not arrAppointments Is Nothing AndAlso arrAppointments.Count > appIndex Then
             Dim bProceed As Boolean = True
             If StopItemWorkDay Then
                 ' Unlike the end-time setter, no lunch-break test is made here. Only the work-day
                 ' bounds are checked, inclusively.
-                If param0.TimeOfDay < WorkDayStartDateTime.TimeOfDay Or _
-                    param0.TimeOfDay > WorkDayEndDateTime.TimeOfDay Then
+                If Value.TimeOfDay < WorkDayStartDateTime.TimeOfDay Or _
+                    Value.TimeOfDay > WorkDayEndDateTime.TimeOfDay Then
                     bProceed = False
                     Dim args As New ItemStartTimeOutsideWorkDayEventArgs
                     args.appIndex = appIndex
@@ -150,7 +150,7 @@ Partial Public Class DayView
                             If appExisting.ItemDate.Date = appMoved.ItemDate.Date And Not appExisting.ItemIsAllDayApp Then
                                 ' Uses the proposed start with the item's current end, the mirror
                                 ' of the end-time setter.
-                                bProceed = Not IsOverlappingTimes(appExisting.ItemStartTime, appExisting.ItemEndTime, param0, appMoved.ItemEndTime)
+                                bProceed = Not IsOverlappingTimes(appExisting.ItemStartTime, appExisting.ItemEndTime, Value, appMoved.ItemEndTime)
                                 If Not bProceed Then
                                     Dim args As New ItemStartTimeOverlapEventArgs
                                     args.appIndex = appIndex
@@ -163,89 +163,89 @@ Partial Public Class DayView
                 End If
             End If
             If bProceed Then
-                arrAppointments.Item(appIndex).ItemStartTime = param0
+                arrAppointments.Item(appIndex).ItemStartTime = Value
                 Dim args As New ItemChangedEventArgs
                 args.appField = ChangedPart.StartTime
                 args.appIndex = appIndex
             End If
         End If
     End Sub
-    Public Sub set_ItemTag(ByVal appIndex As Short, ByVal param0 As String)
+    Public Sub set_ItemTag(ByVal appIndex As Short, ByVal Value As String)
         If Not arrAppointments Is Nothing AndAlso arrAppointments.Count > appIndex Then
-            arrAppointments.Item(appIndex).ItemTag = param0
+            arrAppointments.Item(appIndex).ItemTag = Value
         End If
     End Sub
-    Public Sub set_ItemText(ByVal appIndex As Short, ByVal param0 As String)
+    Public Sub set_ItemText(ByVal appIndex As Short, ByVal Value As String)
         If Not arrAppointments Is Nothing AndAlso arrAppointments.Count > appIndex Then
-            arrAppointments.Item(appIndex).ItemText = param0
+            arrAppointments.Item(appIndex).ItemText = Value
         End If
     End Sub
     ''' <summary>
     ''' ItemTitle is a flag. The title text itself is set through set_ItemTitleString.
     ''' </summary>
-    Public Sub set_ItemTitle(ByVal appIndex As Short, ByVal param0 As Boolean)
+    Public Sub set_ItemTitle(ByVal appIndex As Short, ByVal Value As Boolean)
         If Not arrAppointments Is Nothing AndAlso arrAppointments.Count > appIndex Then
-            arrAppointments.Item(appIndex).ItemTitle = param0
+            arrAppointments.Item(appIndex).ItemTitle = Value
         End If
     End Sub
-    Public Sub set_ItemTitleBackColor(ByVal appIndex As Short, ByVal param0 As String)
+    Public Sub set_ItemTitleBackColor(ByVal appIndex As Short, ByVal Value As String)
         If Not arrAppointments Is Nothing AndAlso arrAppointments.Count > appIndex Then
-            arrAppointments.Item(appIndex).ItemTitleBackColor = Color.FromName(param0)
+            arrAppointments.Item(appIndex).ItemTitleBackColor = Color.FromName(Value)
         End If
     End Sub
-    Public Sub set_ItemTitleForeColor(ByVal appIndex As Short, ByVal param0 As String)
+    Public Sub set_ItemTitleForeColor(ByVal appIndex As Short, ByVal Value As String)
         If Not arrAppointments Is Nothing AndAlso arrAppointments.Count > appIndex Then
-            arrAppointments.Item(appIndex).ItemTitleForeColor = Color.FromName(param0)
+            arrAppointments.Item(appIndex).ItemTitleForeColor = Color.FromName(Value)
         End If
     End Sub
-    Public Sub set_ItemTitleIconPath(ByVal appIndex As Short, ByVal param0 As String)
+    Public Sub set_ItemTitleIconPath(ByVal appIndex As Short, ByVal Value As String)
         If Not arrAppointments Is Nothing AndAlso arrAppointments.Count > appIndex Then
-            arrAppointments.Item(appIndex).ItemTitleIconPath = param0
+            arrAppointments.Item(appIndex).ItemTitleIconPath = Value
         End If
     End Sub
-    Public Sub set_ItemTitleString(ByVal appIndex As Short, ByVal param0 As String)
+    Public Sub set_ItemTitleString(ByVal appIndex As Short, ByVal Value As String)
         If Not arrAppointments Is Nothing AndAlso arrAppointments.Count > appIndex Then
-            arrAppointments.Item(appIndex).ItemTitleString = param0
+            arrAppointments.Item(appIndex).ItemTitleString = Value
         End If
     End Sub
     ''' <summary>
     ''' Writes the same field as set_ItemTransparent.
     ''' </summary>
-    Public Sub set_ItemTrans(ByVal appIndex As Short, ByVal param0 As String)
+    Public Sub set_ItemTrans(ByVal appIndex As Short, ByVal Value As String)
         If Not arrAppointments Is Nothing AndAlso arrAppointments.Count > appIndex Then
-            arrAppointments.Item(appIndex).ItemTransparent = param0
+            arrAppointments.Item(appIndex).ItemTransparent = Value
         End If
     End Sub
-    Public Sub set_ItemTransparent(ByVal appIndex As Short, ByVal param0 As String)
+    Public Sub set_ItemTransparent(ByVal appIndex As Short, ByVal Value As String)
         If Not arrAppointments Is Nothing AndAlso arrAppointments.Count > appIndex Then
-            arrAppointments.Item(appIndex).ItemTransparent = param0
+            arrAppointments.Item(appIndex).ItemTransparent = Value
         End If
     End Sub
-    Public Sub set_ItemUID(ByVal appIndex As Short, ByVal param0 As String)
+    Public Sub set_ItemUID(ByVal appIndex As Short, ByVal Value As String)
         If Not arrAppointments Is Nothing AndAlso arrAppointments.Count > appIndex Then
-            arrAppointments.Item(appIndex).ItemUID = param0
+            arrAppointments.Item(appIndex).ItemUID = Value
         End If
     End Sub
-    Public Sub set_ItemIsAllDayApp(ByVal appIndex As Short, ByVal param0 As String)
+    Public Sub set_ItemIsAllDayApp(ByVal appIndex As Short, ByVal Value As String)
         If Not arrAppointments Is Nothing AndAlso arrAppointments.Count > appIndex Then
             ' CBool accepts "True", "False" or numeric text. Any other text throws
             ' InvalidCastException, which is not caught here.
-            arrAppointments.Item(appIndex).ItemIsAllDayApp = CBool(param0)
+            arrAppointments.Item(appIndex).ItemIsAllDayApp = CBool(Value)
         End If
     End Sub
     ''' <summary>
     ''' Returns an empty string when the index is out of range.
     ''' </summary>
     Public Function get_ItemToolTip(ByVal appIndex As Short) As String
-        Dim paramret As String = ""
+        Dim sValue As String = ""
         If Not arrAppointments Is Nothing AndAlso arrAppointments.Count > appIndex Then
-            paramret = arrAppointments.Item(appIndex).ItemToolTip
+            sValue = arrAppointments.Item(appIndex).ItemToolTip
         End If
-        Return paramret
+        Return sValue
     End Function
-    Public Sub set_ItemToolTip(ByVal appIndex As Short, ByVal param0 As String)
+    Public Sub set_ItemToolTip(ByVal appIndex As Short, ByVal Value As String)
         If Not arrAppointments Is Nothing AndAlso arrAppointments.Count > appIndex Then
-            arrAppointments.Item(appIndex).ItemToolTip = param0
+            arrAppointments.Item(appIndex).ItemToolTip = Value
         End If
     End Sub
 

@@ -94,16 +94,8 @@ Partial Public Class DayView
                         .ItemBorderColor = AppDefaultBorderColor
 
                         Dim IsImportingDescription As Boolean = False
-                        Dim Encoding As New ASCIIEncoding
-                        Dim AscCr As Byte() = New Byte(0) {}
-                        Dim AscLf As Byte() = New Byte(0) {}
-                        AscCr(0) = 13
-                        AscLf(0) = 10
-                        ' These are the ASCII codes 13 and 10, giving CR LF as the line separator
-                        ' for appended description lines.
-                        Dim sCr As String = Encoding.GetString(AscCr)
-                        Dim sLf As String = Encoding.GetString(AscLf)
-                        Dim sCrLf As String = sCr & sLf
+                        ' CR LF is the line separator for appended description lines.
+                        Dim sCrLf As String = vbCrLf
 
                         For Each Line As String In Cal
                             ' A line counts as a property only if it has a colon after the first
@@ -183,16 +175,16 @@ Partial Public Class DayView
             RefreshAppointmentsBar()
             RefreshAllAppointmentsBar(False)
 
-            Dim TempHourHeight As Integer = CInt((Me.VisibleHoursCount * 60) / (CInt(MarkersTick)))
+            Dim maxTotalTicks As Integer = CInt((Me.VisibleHoursCount * 60) / (CInt(MarkersTick)))
             ' This is the height of one quarter hour, HourHeightReal * 15 / 60, truncated.
-            Dim TempUnitCount As Integer = CInt(Math.Truncate((HourHeightReal * 15) / 60))
+            Dim quarterHourHeight As Integer = CInt(Math.Truncate((HourHeightReal * 15) / 60))
             ' The maximum counts marker rows and treats CInt(MarkersTick) as minutes per marker.
             ' Rows times minutes over 15 gives the total quarter hours. Subtract the quarter hours
             ' that fit in DayViewHeight2, then convert back to rows. Example: 24 hours with
             ' 30-minute markers is 48 rows, or 96 quarters; a 10-pixel quarter and a 400-pixel
             ' view show 40, so the maximum is (96-40)*15/30 = 28.
             ' A negative maximum means every visible hour fits, so the bar is pinned at 0.
-            VScrollBar1.Maximum = Math.Max(0, CInt(Math.Truncate(((Math.Truncate(TempHourHeight * CInt(MarkersTick) / 15) - Math.Truncate(DayViewHeight2 / TempUnitCount)) * 15) / CInt(MarkersTick))))
+            VScrollBar1.Maximum = Math.Max(0, CInt(Math.Truncate(((Math.Truncate(maxTotalTicks * CInt(MarkersTick) / 15) - Math.Truncate(DayViewHeight2 / quarterHourHeight)) * 15) / CInt(MarkersTick))))
 
             ' The stored scroll value is clamped to the new range, and the bar is redrawn at the
             ' clamped position.
@@ -275,11 +267,9 @@ Partial Public Class DayView
     Public Sub AllDayHeightOverride(ByVal newHeight As Integer)
         If Not AllDayVisible Then Exit Sub
 
-        Dim Temp_AllDayHeight_New As Integer = AllDayAppointmentsBarHeight()
-
         ' The override can only enlarge the bar. A height below what the all-day appointments need
         ' is ignored.
-        If Temp_AllDayHeight_New > newHeight Then Exit Sub
+        If AllDayAppointmentsBarHeight() > newHeight Then Exit Sub
 
         ' The flag is raised only while the height is assigned, so code reacting to the change can
         ' tell this override from other resizes.
@@ -358,9 +348,6 @@ Partial Public Class DayView
         Return bIsTimeAllowed
     End Function
     Friend Function CheckTimeSnap(ByVal objAppointment As Appointment, ByVal dNewStartTime As Date, ByVal dNewEndTime As Date, Optional ByVal isUseTemporary As Boolean = False) As Boolean
-        Dim bIsTimeAllowed As Boolean = True
-        Dim iMultipler As Integer = 1
-
         Dim OldTime As Date
         Dim NewTime As Date
 
@@ -384,36 +371,31 @@ Partial Public Class DayView
         End If
 
 
-        bIsTimeAllowed = Utils.CheckTimeSnap(OldTime, NewTime, TimeSnap)
-        Return bIsTimeAllowed
+        Return Utils.CheckTimeSnap(OldTime, NewTime, TimeSnap)
     End Function
     Friend Function SetNewStartTime(ByVal objAppointment As Appointment, ByVal dNewStartTime As Date, Optional ByVal isUseTemporary As Boolean = False) As Date
         Dim OldTime As Date
-        Dim NewTime As Date
 
         If isUseTemporary Then
             OldTime = objAppointment.TemporaryStartTime
         Else
             OldTime = objAppointment.ItemStartTime
         End If
-        NewTime = dNewStartTime
 
         ' IIf evaluates both arguments, so SetNewTimeByTimeSnap runs even when snapping is off;
         ' its result is then discarded.
-        Return IIf(bIsNeedToSnapWhileDragging, SetNewTimeByTimeSnap(OldTime, NewTime, TimeSnap), dNewStartTime)
+        Return IIf(bIsNeedToSnapWhileDragging, SetNewTimeByTimeSnap(OldTime, dNewStartTime, TimeSnap), dNewStartTime)
     End Function
     Friend Function SetNewEndTime(ByVal objAppointment As Appointment, ByVal dNewEndTime As Date, Optional ByVal isUseTemporary As Boolean = False) As Date
         Dim OldTime As Date
-        Dim NewTime As Date
 
         If isUseTemporary Then
             OldTime = objAppointment.TemporaryEndTime
         Else
             OldTime = objAppointment.ItemEndTime
         End If
-        NewTime = dNewEndTime
 
-        Return IIf(bIsNeedToSnapWhileDragging, SetNewTimeByTimeSnap(OldTime, NewTime, TimeSnap), dNewEndTime)
+        Return IIf(bIsNeedToSnapWhileDragging, SetNewTimeByTimeSnap(OldTime, dNewEndTime, TimeSnap), dNewEndTime)
     End Function
 #End Region
 #Region " Operations "
@@ -435,7 +417,7 @@ Partial Public Class DayView
     End Function
     Friend Sub RemoveItem(ByVal objAppointment As Appointment)
         If arrAppointments IsNot Nothing Then
-            Dim isRemoved As Boolean = arrAppointments.Remove(objAppointment)
+            arrAppointments.Remove(objAppointment)
             If arrAppointments.Count = 0 Then
                 arrAppointments = Nothing
             End If

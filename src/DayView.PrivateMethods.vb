@@ -54,12 +54,12 @@ Partial Public Class DayView
             If Me.TitleBarBorderStyle = dvTitleBorderStyle.FixedSingle Then
                 Select Case Me.TitleAppearance
                     Case dvTitleAppearance.Flat
-                        lblTitle.BorderStyle = BorderStyle.FixedSingle
+                        lblTitle.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
                     Case dvTitleAppearance.ThreeD
-                        lblTitle.BorderStyle = BorderStyle.Fixed3D
+                        lblTitle.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
                 End Select
             Else
-                lblTitle.BorderStyle = BorderStyle.None
+                lblTitle.BorderStyle = System.Windows.Forms.BorderStyle.None
             End If
         Else
             ' Example: a height of 25 gives 12, so the lower band covers rows 12 to 24.
@@ -117,12 +117,12 @@ Partial Public Class DayView
             If Me.TitleBarBorderStyle = dvTitleBorderStyle.FixedSingle Then
                 Select Case Me.TitleAppearance
                     Case dvTitleAppearance.Flat
-                        lblTitle.BorderStyle = BorderStyle.FixedSingle
+                        lblTitle.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
                     Case dvTitleAppearance.ThreeD
-                        lblTitle.BorderStyle = BorderStyle.Fixed3D
+                        lblTitle.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
                 End Select
             Else
-                lblTitle.BorderStyle = BorderStyle.None
+                lblTitle.BorderStyle = System.Windows.Forms.BorderStyle.None
             End If
         End If
 
@@ -239,13 +239,13 @@ Partial Public Class DayView
             If Me.VScrollBar1.Visible Then
                 ' The panel is 1 px wider than the scroll bar so its back color shows as a border
                 ' line.
-                Me.panScrollBar.Width = CInt(Me.VScrollBar1.Width + 1)
+                Me.panScrollBar.Width = Me.VScrollBar1.Width + 1
             End If
         Else
             gColor = Color.Transparent
 
             If Me.VScrollBar1.Visible Then
-                Me.panScrollBar.Width = CInt(VScrollBar1.Width)
+                Me.panScrollBar.Width = VScrollBar1.Width
             End If
         End If
 
@@ -575,14 +575,14 @@ Partial Public Class DayView
         Dim gAppIndex As Integer = -1
 
         If Not Me.arrAppointments Is Nothing Then
-            Dim gii As Integer = 0
-            While gii < arrAppointments.Count And gAppIndex = -1
+            Dim i As Integer = 0
+            While i < arrAppointments.Count And gAppIndex = -1
                 ' Matches by reference, not by value. The first match is returned, or -1 when the
                 ' item is absent or the list is Nothing.
-                If arrAppointments.Item(gii) Is objAppointment Then
-                    gAppIndex = gii
+                If arrAppointments.Item(i) Is objAppointment Then
+                    gAppIndex = i
                 End If
-                gii += 1
+                i += 1
             End While
         End If
 

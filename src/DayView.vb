@@ -401,10 +401,6 @@ Partial Public Class DayView
     Private colHighlightColor As System.Drawing.Color
     Private bHourAutoSize As Boolean
     ''' <summary>
-    ''' Declared without a size, so it stays Nothing until an array is assigned.
-    ''' </summary>
-    Private input As String()
-    ''' <summary>
     ''' The 24 hour captions, filled in New.
     ''' </summary>
     Private arrHourCaption As List(Of String)

@@ -106,9 +106,7 @@ Class Utils
 	
 	Friend Shared Function GetAppFromClipboard() As Appointment
 		
-		Dim retApp As Appointment = AppDomain.CurrentDomain.GetData("Appointment")
-		
-		Return retApp
+		Return AppDomain.CurrentDomain.GetData("Appointment")
 		
 	End Function
 	
