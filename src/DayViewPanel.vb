@@ -1323,8 +1323,8 @@ Friend Class DayViewPanel
         Dim isCursorSet As Boolean = False
 
         If Not objDayView Is Nothing Then
-            Dim iTimeByPosition As Date = RecalcTimeByPosition(Me.PointToClient(MousePosition).Y, objDayView.DayViewDate)
-            objDayView.RaiseMouseMoveTimeEvent(iTimeByPosition, Utils.GetButtonValue(e.Button), 0)
+            Dim dTimeByPosition As Date = RecalcTimeByPosition(Me.PointToClient(MousePosition).Y, objDayView.DayViewDate)
+            objDayView.RaiseMouseMoveTimeEvent(dTimeByPosition, Utils.GetButtonValue(e.Button), 0)
             objDayView.RaiseMouseMoveEvent(e, Utils.AreaCodes.DayViewPanel1)
 
             If isStartSelecting = False Then
@@ -1442,13 +1442,13 @@ Friend Class DayViewPanel
                 'Selection items by mouse
                 isContinueSelecting = True
 
-                Dim iTemp As Date = RecalcTimeByPosition(Me.PointToClient(MousePosition).Y, objDayView.DayViewDate)
+                Dim dPointerTime As Date = RecalcTimeByPosition(Me.PointToClient(MousePosition).Y, objDayView.DayViewDate)
 
                 ' The selection end moves only when Utils.CheckTimeSnap accepts the new time
                 ' against the current end, or against the start while there is no end yet.
-                If Utils.CheckTimeSnap(iTemp, IIf(dSelectionTimeEnd = Nothing, dSelectionTimeStart, dSelectionTimeEnd), objDayView.TimeSnap) = True Then
+                If Utils.CheckTimeSnap(dPointerTime, IIf(dSelectionTimeEnd = Nothing, dSelectionTimeStart, dSelectionTimeEnd), objDayView.TimeSnap) = True Then
 
-                    dSelectionTimeEnd = Utils.RoundTimeToTimeSnap(iTemp, objDayView.TimeSnap)
+                    dSelectionTimeEnd = Utils.RoundTimeToTimeSnap(dPointerTime, objDayView.TimeSnap)
 
                     ' Dragging past midnight yields 00:00 of the next date. Stepping back a minute
                     ' at a time keeps the end on the start's date, for example at 23:59.
@@ -1492,9 +1492,9 @@ Friend Class DayViewPanel
                 ' CLICK for deselect appointment
 
                 'Whole panel click
-                Dim iResultDate As Date = RecalcTimeByPosition(Me.PointToClient(MousePosition).Y, objDayView.DayViewDate)
+                Dim dResultDate As Date = RecalcTimeByPosition(Me.PointToClient(MousePosition).Y, objDayView.DayViewDate)
 
-                objDayView.RaiseClickEvent(iResultDate)
+                objDayView.RaiseClickEvent(dResultDate)
 
                 objDayView.Deselect()
 
@@ -1515,7 +1515,7 @@ Friend Class DayViewPanel
                             iStep = 60
                     End Select
 
-                    dSelectionTimeStart = iResultDate
+                    dSelectionTimeStart = dResultDate
                     ' Rounds the start down to the snap step, for example 9:37 to 9:30 with a
                     ' 15-minute step.
                     While dSelectionTimeStart.Minute / iStep > Truncate(dSelectionTimeStart.Minute / iStep)
@@ -1595,8 +1595,8 @@ Friend Class DayViewPanel
             ' CLICK for deselect appointment
 
             'Whole panel click
-            Dim iResultDate As Date = RecalcTimeByPosition(Me.PointToClient(MousePosition).Y, objDayView.DayViewDate)
-            objDayView.RaiseDblClickEvent(iResultDate)
+            Dim dResultDate As Date = RecalcTimeByPosition(Me.PointToClient(MousePosition).Y, objDayView.DayViewDate)
+            objDayView.RaiseDblClickEvent(dResultDate)
         Else
             objDayView.RaiseItemDblClickEvent(objAppointmentToDrag)
         End If
@@ -1613,8 +1613,8 @@ Friend Class DayViewPanel
         objToolTip.Hide(Me)
 
         If Not objDayView Is Nothing Then
-            Dim iTimeByPosition As Date = RecalcTimeByPosition(Me.PointToClient(MousePosition).Y, objDayView.DayViewDate)
-            objDayView.RaiseMouseDownTimeEvent(iTimeByPosition, Utils.GetButtonValue(e.Button), 0)
+            Dim dTimeByPosition As Date = RecalcTimeByPosition(Me.PointToClient(MousePosition).Y, objDayView.DayViewDate)
+            objDayView.RaiseMouseDownTimeEvent(dTimeByPosition, Utils.GetButtonValue(e.Button), 0)
             objDayView.RaiseMouseDownEvent(e, Utils.AreaCodes.DayViewPanel1)
 
             'REMOVE RED COLOR WHEN MOUSE DOWN
@@ -1629,30 +1629,30 @@ Friend Class DayViewPanel
 
             If Not objDayView.Appointments Is Nothing Then
                 'Check for appointment state and set NeedToDrag property
-                Dim iDragging_App_Top As Integer = Me.PointToClient(MousePosition).Y
+                Dim iMouseY As Integer = Me.PointToClient(MousePosition).Y
                 Dim appToDrag As Appointment = Nothing
                 Dim appToStretch As Appointment = Nothing
                 For Each obj As Appointment In objDayView.Appointments
 
                     If objDayView.AllowItemDrag Or objDayView.AllowItemStretch Then
                         'Stretching App
-                        Dim bIsAppReadyToStretch As Short = AppReadyToStretch(obj)
-                        If bIsAppReadyToStretch > 0 Then
+                        Dim iStretchEdge As Short = AppReadyToStretch(obj)
+                        If iStretchEdge > 0 Then
                             appToStretch = obj
                             ' A press on an edge starts no time selection either.
                             bIsAppDragging = True
 
-                            If bIsAppReadyToStretch = 1 Then
+                            If iStretchEdge = 1 Then
                                 obj.IsStretchingToTop = True
-                                Utils.iMouseY = iDragging_App_Top - obj.Top
+                                Utils.iMouseY = iMouseY - obj.Top
                             Else
                                 obj.IsStretchingToBottom = True
-                                Utils.iMouseY = iDragging_App_Top - (obj.Top + obj.Height)
+                                Utils.iMouseY = iMouseY - (obj.Top + obj.Height)
                             End If
 
                         ElseIf AppReadyToDrag(obj) Then
                             obj.IsReadyToDrag = True
-                            Utils.iMouseY = iDragging_App_Top - obj.Top
+                            Utils.iMouseY = iMouseY - obj.Top
                             appToDrag = obj
 
                             ' Temporary times start from the current times and track the drop
@@ -1701,7 +1701,7 @@ Friend Class DayViewPanel
                         iStep = 60
                 End Select
 
-                dSelectionTimeStart = iTimeByPosition
+                dSelectionTimeStart = dTimeByPosition
                 While dSelectionTimeStart.Minute / iStep > Truncate(dSelectionTimeStart.Minute / iStep)
                     dSelectionTimeStart = dSelectionTimeStart.AddMinutes(-1)
                 End While
@@ -1725,9 +1725,9 @@ Friend Class DayViewPanel
                 isContinueSelecting = False
             End If
 
-            Dim iTimeByPosition As Date = RecalcTimeByPosition(Me.PointToClient(MousePosition).Y, objDayView.DayViewDate)
+            Dim dTimeByPosition As Date = RecalcTimeByPosition(Me.PointToClient(MousePosition).Y, objDayView.DayViewDate)
 
-            objDayView.RaiseMouseUpTimeEvent(iTimeByPosition, Utils.GetButtonValue(e.Button), 0)
+            objDayView.RaiseMouseUpTimeEvent(dTimeByPosition, Utils.GetButtonValue(e.Button), 0)
             objDayView.RaiseMouseUpEvent(e, Utils.AreaCodes.DayViewPanel1)
 
             If Not objDayView.Appointments Is Nothing Then

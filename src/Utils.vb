@@ -25,45 +25,45 @@ Class Utils
 		If sDTStamp.Length > 7 Then
 			
 			Try
-                Dim iDay, iMonth, iYear As String
+                Dim sDay, sMonth, sYear As String
 				
 				
-				iYear = sDTStamp.Substring(0, 4)
-				iMonth = sDTStamp.Substring(4, 2)
-				iDay = sDTStamp.Substring(6, 2)
+				sYear = sDTStamp.Substring(0, 4)
+				sMonth = sDTStamp.Substring(4, 2)
+				sDay = sDTStamp.Substring(6, 2)
 				
-				If iMonth.Substring(0, 1) = "0" Then
-					iMonth = iMonth.Substring(1, 1)
+				If sMonth.Substring(0, 1) = "0" Then
+					sMonth = sMonth.Substring(1, 1)
 				End If
 				
-				If iDay.Substring(0, 1) = "0" Then
-					iDay = iDay.Substring(1, 1)
+				If sDay.Substring(0, 1) = "0" Then
+					sDay = sDay.Substring(1, 1)
 				End If
-				If IsNumeric(iYear) = True And IsNumeric(iMonth) = True And IsNumeric(iDay) = True Then
+				If IsNumeric(sYear) = True And IsNumeric(sMonth) = True And IsNumeric(sDay) = True Then
 					
-					dtTemp = New Date(Convert.ToInt32( iYear), Convert.ToInt32( iMonth), Convert.ToInt32( iDay), 0, 0, 0)
+					dtTemp = New Date(Convert.ToInt32( sYear), Convert.ToInt32( sMonth), Convert.ToInt32( sDay), 0, 0, 0)
 					
 					If sDTStamp.Length > 14 Then
 						If sDTStamp.Substring(8, 1) = "T" Then
-                            Dim iHour, iMinute, iSecond As String
-							iHour = sDTStamp.Substring(9, 2)
-							iMinute = sDTStamp.Substring(11, 2)
-							iSecond = sDTStamp.Substring(13, 2)
+                            Dim sHour, sMinute, sSecond As String
+							sHour = sDTStamp.Substring(9, 2)
+							sMinute = sDTStamp.Substring(11, 2)
+							sSecond = sDTStamp.Substring(13, 2)
 							
-							If iHour.Substring(0, 1) = "0" Then
-								iHour = iHour.Substring(1, 1)
+							If sHour.Substring(0, 1) = "0" Then
+								sHour = sHour.Substring(1, 1)
 							End If
-							If iMinute.Substring(0, 1) = "0" Then
-								iMinute = iMinute.Substring(1, 1)
+							If sMinute.Substring(0, 1) = "0" Then
+								sMinute = sMinute.Substring(1, 1)
 							End If
-							If iSecond.Substring(0, 1) = "0" Then
-								iSecond = iSecond.Substring(1, 1)
+							If sSecond.Substring(0, 1) = "0" Then
+								sSecond = sSecond.Substring(1, 1)
 							End If
 							
-							If IsNumeric(iHour) = True And IsNumeric(iMinute) = True And IsNumeric(iSecond) = True Then
-                                dtTemp = dtTemp.AddHours(Convert.ToInt32(iHour))
-                                dtTemp = dtTemp.AddMinutes(Convert.ToInt32(iMinute))
-                                dtTemp = dtTemp.AddSeconds(Convert.ToInt32(iSecond))
+							If IsNumeric(sHour) = True And IsNumeric(sMinute) = True And IsNumeric(sSecond) = True Then
+                                dtTemp = dtTemp.AddHours(Convert.ToInt32(sHour))
+                                dtTemp = dtTemp.AddMinutes(Convert.ToInt32(sMinute))
+                                dtTemp = dtTemp.AddSeconds(Convert.ToInt32(sSecond))
 							End If
 							
 						End If
