@@ -116,19 +116,18 @@ Friend Class DesignerForm
     ''' </summary>
     Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
         If Not Me.objDayView Is Nothing And Not Me.objDayViewBackup Is Nothing Then
-            For Each _CurrentProperty As PropertyInfo In Me.objDayViewBackup.GetType().GetProperties()
+            For Each objProperty As PropertyInfo In Me.objDayViewBackup.GetType().GetProperties()
                 Dim isCloneable As Boolean = False
-                For Each _CurrentAttribute As System.Attribute In _CurrentProperty.GetCustomAttributes(False)
-                    If TypeOf _CurrentAttribute Is Cloneable Then
-                        Dim _CurrentCloneableAttribute As Cloneable = DirectCast(_CurrentAttribute, Cloneable)
-                        isCloneable = _CurrentCloneableAttribute.IsCloneable
+                For Each objAttribute As System.Attribute In objProperty.GetCustomAttributes(False)
+                    If TypeOf objAttribute Is Cloneable Then
+                        isCloneable = DirectCast(objAttribute, Cloneable).IsCloneable
                     End If
                 Next
-                If isCloneable And _CurrentProperty.CanRead And _CurrentProperty.CanWrite Then
+                If isCloneable And objProperty.CanRead And objProperty.CanWrite Then
                     ' A property whose setter throws is skipped, so the remaining properties are
                     ' still restored.
                     Try
-                        _CurrentProperty.SetValue(Me.objDayView, _CurrentProperty.GetValue(Me.objDayViewBackup, Nothing), Nothing)
+                        objProperty.SetValue(Me.objDayView, objProperty.GetValue(Me.objDayViewBackup, Nothing), Nothing)
                     Catch
                     End Try
                 End If
@@ -149,25 +148,23 @@ Friend Class DesignerForm
 
     Private Sub TreeView1_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeView1.AfterSelect
         ' Every page is first hidden and undocked, so at most one page fills the group box.
-        For Each _CurrentControl As Control In Me.gbPages.Controls
-            If TypeOf _CurrentControl Is UserControl Then
-                _CurrentControl.Dock = DockStyle.None
-                _CurrentControl.Visible = False
+        For Each objControl As Control In Me.gbPages.Controls
+            If TypeOf objControl Is UserControl Then
+                objControl.Dock = DockStyle.None
+                objControl.Visible = False
             End If
         Next
-        Dim _Panel As UserControl
         ' The parent nodes have no Tag, so selecting one leaves every page hidden and the group
         ' box title unchanged.
         If Not e.Node.Tag Is Nothing Then
             If e.Node.Tag.ToString <> "" Then
-                For Each _CurrentControl As Control In Me.gbPages.Controls
-                    If TypeOf _CurrentControl Is UserControl Then
+                For Each objControl As Control In Me.gbPages.Controls
+                    If TypeOf objControl Is UserControl Then
                         ' The node's Tag must match a page's Name exactly, or no page is shown.
-                        If _CurrentControl.Name = e.Node.Tag.ToString Then
-                            _CurrentControl.Visible = True
-                            _CurrentControl.Dock = DockStyle.Fill
-                            _Panel = DirectCast(_CurrentControl, UserControl)
-                            _Panel.BorderStyle = BorderStyle.None
+                        If objControl.Name = e.Node.Tag.ToString Then
+                            objControl.Visible = True
+                            objControl.Dock = DockStyle.Fill
+                            DirectCast(objControl, UserControl).BorderStyle = BorderStyle.None
                             Me.gbPages.Text = e.Node.Text
                         End If
                     End If

@@ -36,39 +36,39 @@ Friend Class DesignerPanelAppointmentAppearanceSettings
     End Sub
 
     Private Sub pbAppDefaultBackColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbAppAllDayForeColor.Click, pbAppAllDayBackColor.Click, pbAppAllDayBackColor2.Click, pbAppDefaultForeColor.Click, pbAppDefaultBackColor2.Click, pbAppDefaultDraggingBackColor.Click, pbAppDefaultTitleForeColor.Click, pbAppDefaultTitleBackColor.Click, pbAppDefaultBackColor.Click
-        Dim pbObject As PictureBox
+        Dim pb As PictureBox
 
         ' The dialog opens at the swatch's current color. On Cancel, neither the swatch nor the
         ' DayView changes.
         ColorDialog1.Color = sender.BackColor
         If ColorDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            pbObject = CType(sender, PictureBox)
-            pbObject.BackColor = ColorDialog1.Color
+            pb = CType(sender, PictureBox)
+            pb.BackColor = ColorDialog1.Color
             ' Dispatch is by control Name, so a renamed swatch matches no case and its new color
             ' stays only on the swatch.
-            Select Case pbObject.Name
+            Select Case pb.Name
                 Case "pbAppDefaultBackColor"
-                    _ObjDayView.AppDefaultBackColor = pbObject.BackColor
+                    _ObjDayView.AppDefaultBackColor = pb.BackColor
                 Case "pbAppDefaultBackColor2"
-                    _ObjDayView.AppDefaultBackColor2 = pbObject.BackColor
+                    _ObjDayView.AppDefaultBackColor2 = pb.BackColor
                 Case "pbAppDefaultSelectedBackColor"
-                    _ObjDayView.AppDefaultSelectedBackColor = pbObject.BackColor
+                    _ObjDayView.AppDefaultSelectedBackColor = pb.BackColor
                 Case "pbAppDefaultSelectedBackColor2"
-                    _ObjDayView.AppDefaultSelectedBackColor2 = pbObject.BackColor
+                    _ObjDayView.AppDefaultSelectedBackColor2 = pb.BackColor
                 Case "pbAppDefaultForeColor"
-                    _ObjDayView.AppDefaultForeColor = pbObject.BackColor
+                    _ObjDayView.AppDefaultForeColor = pb.BackColor
                 Case "pbAppDefaultTitleBackColor"
-                    _ObjDayView.AppDefaultTitleBackColor = pbObject.BackColor
+                    _ObjDayView.AppDefaultTitleBackColor = pb.BackColor
                 Case "pbAppDefaultTitleForeColor"
-                    _ObjDayView.AppDefaultTitleForeColor = pbObject.BackColor
+                    _ObjDayView.AppDefaultTitleForeColor = pb.BackColor
                 Case "pbAppDefaultDraggingBackColor"
-                    _ObjDayView.AppDefaultDraggingBackColor = pbObject.BackColor
+                    _ObjDayView.AppDefaultDraggingBackColor = pb.BackColor
                 Case "pbAppAllDayBackColor"
-                    _ObjDayView.AppDefaultAllDayBackColor = pbObject.BackColor
+                    _ObjDayView.AppDefaultAllDayBackColor = pb.BackColor
                 Case "pbAppAllDayBackColor2"
-                    _ObjDayView.AppDefaultAllDayBackColor2 = pbObject.BackColor
+                    _ObjDayView.AppDefaultAllDayBackColor2 = pb.BackColor
                 Case "pbAppAllDayForeColor"
-                    _ObjDayView.AppDefaultAllDayForeColor = pbObject.BackColor
+                    _ObjDayView.AppDefaultAllDayForeColor = pb.BackColor
 
             End Select
         End If

@@ -24,7 +24,7 @@ Class DesignerPanelAppointmentDataSourceSettings
         ' 9999 marks a field as unmapped and is also every spinner's Maximum, so a mapped column
         ' is a number from 0 to 9998. A stored value outside 0 to 9999 makes the Value assignment
         ' below throw.
-        chkItemFieldBackColor.Checked = IIf(objDayView.ItemFieldBackColor = 9999, False, True)
+        chkItemFieldBackColor.Checked = objDayView.ItemFieldBackColor <> 9999
         ' Assigning Value raises ValueChanged, which writes the same number back to the DayView
         ' property. For example, ItemFieldBackColor = 4 is written back as 4.
         nudItemFieldBackColor.Value = objDayView.ItemFieldBackColor
@@ -32,76 +32,76 @@ Class DesignerPanelAppointmentDataSourceSettings
         ' changes. If a box is already in the loaded state, its handler does not run and would not
         ' update the spinner.
         nudItemFieldBackColor.Enabled = chkItemFieldBackColor.Checked
-        chkItemFieldCategory.Checked = IIf(objDayView.ItemFieldCategory = 9999, False, True)
+        chkItemFieldCategory.Checked = objDayView.ItemFieldCategory <> 9999
         nudItemFieldCategory.Value = objDayView.ItemFieldCategory
         nudItemFieldCategory.Enabled = chkItemFieldCategory.Checked
-        chkItemFieldDate.Checked = IIf(objDayView.ItemFieldDate = 9999, False, True)
+        chkItemFieldDate.Checked = objDayView.ItemFieldDate <> 9999
         nudItemFieldDate.Value = objDayView.ItemFieldDate
         nudItemFieldDate.Enabled = chkItemFieldDate.Checked
-        chkItemFieldEndTime.Checked = IIf(objDayView.ItemFieldEndTime = 9999, False, True)
+        chkItemFieldEndTime.Checked = objDayView.ItemFieldEndTime <> 9999
         nudItemFieldEndTime.Value = objDayView.ItemFieldEndTime
         nudItemFieldEndTime.Enabled = chkItemFieldEndTime.Checked
-        chkItemFieldIconPath.Checked = IIf(objDayView.ItemFieldIconPath = 9999, False, True)
+        chkItemFieldIconPath.Checked = objDayView.ItemFieldIconPath <> 9999
         nudItemFieldIconPath.Value = objDayView.ItemFieldIconPath
         nudItemFieldIconPath.Enabled = chkItemFieldIconPath.Checked
-        chkItemFieldLocation.Checked = IIf(objDayView.ItemFieldLocation = 9999, False, True)
+        chkItemFieldLocation.Checked = objDayView.ItemFieldLocation <> 9999
         nudItemFieldLocation.Value = objDayView.ItemFieldLocation
         nudItemFieldLocation.Enabled = chkItemFieldLocation.Checked
-        chkItemFieldPriority.Checked = IIf(objDayView.ItemFieldPriority = 9999, False, True)
+        chkItemFieldPriority.Checked = objDayView.ItemFieldPriority <> 9999
         nudItemFieldPriority.Value = objDayView.ItemFieldPriority
         nudItemFieldPriority.Enabled = chkItemFieldPriority.Checked
-        chkItemFieldStartTime.Checked = IIf(objDayView.ItemFieldStartTime = 9999, False, True)
+        chkItemFieldStartTime.Checked = objDayView.ItemFieldStartTime <> 9999
         nudItemFieldStartTime.Value = objDayView.ItemFieldStartTime
         nudItemFieldStartTime.Enabled = chkItemFieldStartTime.Checked
-        chkItemFieldText.Checked = IIf(objDayView.ItemFieldText = 9999, False, True)
+        chkItemFieldText.Checked = objDayView.ItemFieldText <> 9999
         nudItemFieldText.Value = objDayView.ItemFieldText
         nudItemFieldText.Enabled = chkItemFieldText.Checked
-        chkItemFieldTitleBackColor.Checked = IIf(objDayView.ItemFieldTitleBackColor = 9999, False, True)
+        chkItemFieldTitleBackColor.Checked = objDayView.ItemFieldTitleBackColor <> 9999
         nudItemFieldTitleBackColor.Value = objDayView.ItemFieldTitleBackColor
         nudItemFieldTitleBackColor.Enabled = chkItemFieldTitleBackColor.Checked
-        chkItemFieldTitleString.Checked = IIf(objDayView.ItemFieldTitleString = 9999, False, True)
+        chkItemFieldTitleString.Checked = objDayView.ItemFieldTitleString <> 9999
         nudItemFieldTitleString.Value = objDayView.ItemFieldTitleString
         nudItemFieldTitleString.Enabled = chkItemFieldTitleString.Checked
-        chkItemFieldUID.Checked = IIf(objDayView.ItemFieldUID = 9999, False, True)
+        chkItemFieldUID.Checked = objDayView.ItemFieldUID <> 9999
         nudItemFieldUID.Value = objDayView.ItemFieldUID
         nudItemFieldUID.Enabled = chkItemFieldUID.Checked
 
         ' Same three steps as above, for the fields laid out in the right-hand column of the
         ' group.
-        chkItemFieldBackColor2.Checked = IIf(objDayView.ItemFieldBackColor2 = 9999, False, True)
+        chkItemFieldBackColor2.Checked = objDayView.ItemFieldBackColor2 <> 9999
         nudItemFieldBackColor2.Value = objDayView.ItemFieldBackColor2
         nudItemFieldBackColor2.Enabled = chkItemFieldBackColor2.Checked
-        chkItemFieldClass.Checked = IIf(objDayView.ItemFieldClass = 9999, False, True)
+        chkItemFieldClass.Checked = objDayView.ItemFieldClass <> 9999
         nudItemFieldClass.Value = objDayView.ItemFieldClass
         nudItemFieldClass.Enabled = chkItemFieldClass.Checked
-        chkItemFieldDTStamp.Checked = IIf(objDayView.ItemFieldDTStamp = 9999, False, True)
+        chkItemFieldDTStamp.Checked = objDayView.ItemFieldDTStamp <> 9999
         nudItemFieldDTStamp.Value = objDayView.ItemFieldDTStamp
         nudItemFieldDTStamp.Enabled = chkItemFieldDTStamp.Checked
-        chkItemFieldForeColor.Checked = IIf(objDayView.ItemFieldForeColor = 9999, False, True)
+        chkItemFieldForeColor.Checked = objDayView.ItemFieldForeColor <> 9999
         nudItemFieldForeColor.Value = objDayView.ItemFieldForeColor
         nudItemFieldForeColor.Enabled = chkItemFieldForeColor.Checked
-        chkItemFieldIsAllDayApp.Checked = IIf(objDayView.ItemFieldIsAllDayApp = 9999, False, True)
+        chkItemFieldIsAllDayApp.Checked = objDayView.ItemFieldIsAllDayApp <> 9999
         nudItemFieldIsAllDayApp.Value = objDayView.ItemFieldIsAllDayApp
         nudItemFieldIsAllDayApp.Enabled = chkItemFieldIsAllDayApp.Checked
-        chkItemFieldOrganizer.Checked = IIf(objDayView.ItemFieldOrganizer = 9999, False, True)
+        chkItemFieldOrganizer.Checked = objDayView.ItemFieldOrganizer <> 9999
         nudItemFieldOrganizer.Value = objDayView.ItemFieldOrganizer
         nudItemFieldOrganizer.Enabled = chkItemFieldOrganizer.Checked
-        chkItemFieldSequence.Checked = IIf(objDayView.ItemFieldSequence = 9999, False, True)
+        chkItemFieldSequence.Checked = objDayView.ItemFieldSequence <> 9999
         nudItemFieldSequence.Value = objDayView.ItemFieldSequence
         nudItemFieldSequence.Enabled = chkItemFieldSequence.Checked
-        chkItemFieldTag.Checked = IIf(objDayView.ItemFieldTag = 9999, False, True)
+        chkItemFieldTag.Checked = objDayView.ItemFieldTag <> 9999
         nudItemFieldTag.Value = objDayView.ItemFieldTag
         nudItemFieldTag.Enabled = chkItemFieldTag.Checked
-        chkItemFieldTitle.Checked = IIf(objDayView.ItemFieldTitle = 9999, False, True)
+        chkItemFieldTitle.Checked = objDayView.ItemFieldTitle <> 9999
         nudItemFieldTitle.Value = objDayView.ItemFieldTitle
         nudItemFieldTitle.Enabled = chkItemFieldTitle.Checked
-        chkItemFieldTitleForeColor.Checked = IIf(objDayView.ItemFieldTitleForeColor = 9999, False, True)
+        chkItemFieldTitleForeColor.Checked = objDayView.ItemFieldTitleForeColor <> 9999
         nudItemFieldTitleForeColor.Value = objDayView.ItemFieldTitleForeColor
         nudItemFieldTitleForeColor.Enabled = chkItemFieldTitleForeColor.Checked
-        chkItemFieldTrans.Checked = IIf(objDayView.ItemFieldTrans = 9999, False, True)
+        chkItemFieldTrans.Checked = objDayView.ItemFieldTrans <> 9999
         nudItemFieldTrans.Value = objDayView.ItemFieldTrans
         nudItemFieldTrans.Enabled = chkItemFieldTrans.Checked
-        chkItemFieldToolTip.Checked = IIf(objDayView.ItemFieldToolTip = 9999, False, True)
+        chkItemFieldToolTip.Checked = objDayView.ItemFieldToolTip <> 9999
         nudItemFieldToolTip.Value = objDayView.ItemFieldToolTip
         nudItemFieldToolTip.Enabled = chkItemFieldToolTip.Checked
 
@@ -319,10 +319,9 @@ Class DesignerPanelAppointmentDataSourceSettings
         ' spinner and property to 9999.
         For Each c As Control In GroupBox1.Controls
             If TypeOf (c) Is CheckBox Then
-                Dim chkTemp As CheckBox = CType(c, CheckBox)
                 ' A box that is already unchecked raises no event here. Its spinner and property
                 ' keep their current values, normally 9999.
-                chkTemp.Checked = False
+                CType(c, CheckBox).Checked = False
             End If
         Next
     End Sub
@@ -359,65 +358,63 @@ Class DesignerPanelAppointmentDataSourceSettings
 
         ' The cast holds only because every control listed in the Handles clause is a
         ' NumericUpDown.
-        Dim nudTemp As NumericUpDown = CType(sender, NumericUpDown)
+        Dim nud As NumericUpDown = CType(sender, NumericUpDown)
         ' The control's Name string selects the DayView property. Renaming a spinner in the
-        ' designer, or adding a field without a Case here, drops its changes without any error,
-        ' because Case Else does nothing.
-        Select Case nudTemp.Name
+        ' designer, or adding a field without a Case here, drops its changes without any error.
+        Select Case nud.Name
 
             Case "nudItemFieldBackColor"
                 ' The spinners keep the default of zero decimal places, so the Decimal value is a
                 ' whole number and the conversion to Int32 keeps it unchanged.
-                _ObjDayView.ItemFieldBackColor = Convert.ToInt32(nudTemp.Value)
+                _ObjDayView.ItemFieldBackColor = Convert.ToInt32(nud.Value)
             Case "nudItemFieldCategory"
-                _ObjDayView.ItemFieldCategory = Convert.ToInt32(nudTemp.Value)
+                _ObjDayView.ItemFieldCategory = Convert.ToInt32(nud.Value)
             Case "nudItemFieldDate"
-                _ObjDayView.ItemFieldDate = Convert.ToInt32(nudTemp.Value)
+                _ObjDayView.ItemFieldDate = Convert.ToInt32(nud.Value)
             Case "nudItemFieldEndTime"
-                _ObjDayView.ItemFieldEndTime = Convert.ToInt32(nudTemp.Value)
+                _ObjDayView.ItemFieldEndTime = Convert.ToInt32(nud.Value)
             Case "nudItemFieldIconPath"
-                _ObjDayView.ItemFieldIconPath = Convert.ToInt32(nudTemp.Value)
+                _ObjDayView.ItemFieldIconPath = Convert.ToInt32(nud.Value)
             Case "nudItemFieldLocation"
-                _ObjDayView.ItemFieldLocation = Convert.ToInt32(nudTemp.Value)
+                _ObjDayView.ItemFieldLocation = Convert.ToInt32(nud.Value)
             Case "nudItemFieldPriority"
-                _ObjDayView.ItemFieldPriority = Convert.ToInt32(nudTemp.Value)
+                _ObjDayView.ItemFieldPriority = Convert.ToInt32(nud.Value)
             Case "nudItemFieldStartTime"
-                _ObjDayView.ItemFieldStartTime = Convert.ToInt32(nudTemp.Value)
+                _ObjDayView.ItemFieldStartTime = Convert.ToInt32(nud.Value)
             Case "nudItemFieldText"
-                _ObjDayView.ItemFieldText = Convert.ToInt32(nudTemp.Value)
+                _ObjDayView.ItemFieldText = Convert.ToInt32(nud.Value)
             Case "nudItemFieldTitleBackColor"
-                _ObjDayView.ItemFieldTitleBackColor = Convert.ToInt32(nudTemp.Value)
+                _ObjDayView.ItemFieldTitleBackColor = Convert.ToInt32(nud.Value)
             Case "nudItemFieldTitleString"
-                _ObjDayView.ItemFieldTitleString = Convert.ToInt32(nudTemp.Value)
+                _ObjDayView.ItemFieldTitleString = Convert.ToInt32(nud.Value)
             Case "nudItemFieldUID"
-                _ObjDayView.ItemFieldUID = Convert.ToInt32(nudTemp.Value)
+                _ObjDayView.ItemFieldUID = Convert.ToInt32(nud.Value)
 
 
             Case "nudItemFieldBackColor2"
-                _ObjDayView.ItemFieldBackColor2 = Convert.ToInt32(nudTemp.Value)
+                _ObjDayView.ItemFieldBackColor2 = Convert.ToInt32(nud.Value)
             Case "nudItemFieldClass"
-                _ObjDayView.ItemFieldClass = Convert.ToInt32(nudTemp.Value)
+                _ObjDayView.ItemFieldClass = Convert.ToInt32(nud.Value)
             Case "nudItemFieldDTStamp"
-                _ObjDayView.ItemFieldDTStamp = Convert.ToInt32(nudTemp.Value)
+                _ObjDayView.ItemFieldDTStamp = Convert.ToInt32(nud.Value)
             Case "nudItemFieldForeColor"
-                _ObjDayView.ItemFieldForeColor = Convert.ToInt32(nudTemp.Value)
+                _ObjDayView.ItemFieldForeColor = Convert.ToInt32(nud.Value)
             Case "nudItemFieldIsAllDayApp"
-                _ObjDayView.ItemFieldIsAllDayApp = Convert.ToInt32(nudTemp.Value)
+                _ObjDayView.ItemFieldIsAllDayApp = Convert.ToInt32(nud.Value)
             Case "nudItemFieldOrganizer"
-                _ObjDayView.ItemFieldOrganizer = Convert.ToInt32(nudTemp.Value)
+                _ObjDayView.ItemFieldOrganizer = Convert.ToInt32(nud.Value)
             Case "nudItemFieldSequence"
-                _ObjDayView.ItemFieldSequence = Convert.ToInt32(nudTemp.Value)
+                _ObjDayView.ItemFieldSequence = Convert.ToInt32(nud.Value)
             Case "nudItemFieldTag"
-                _ObjDayView.ItemFieldTag = Convert.ToInt32(nudTemp.Value)
+                _ObjDayView.ItemFieldTag = Convert.ToInt32(nud.Value)
             Case "nudItemFieldTitle"
-                _ObjDayView.ItemFieldTitle = Convert.ToInt32(nudTemp.Value)
+                _ObjDayView.ItemFieldTitle = Convert.ToInt32(nud.Value)
             Case "nudItemFieldTitleForeColor"
-                _ObjDayView.ItemFieldTitleForeColor = Convert.ToInt32(nudTemp.Value)
+                _ObjDayView.ItemFieldTitleForeColor = Convert.ToInt32(nud.Value)
             Case "nudItemFieldTrans"
-                _ObjDayView.ItemFieldTrans = Convert.ToInt32(nudTemp.Value)
+                _ObjDayView.ItemFieldTrans = Convert.ToInt32(nud.Value)
             Case "nudItemFieldToolTip"
-                _ObjDayView.ItemFieldToolTip = Convert.ToInt32(nudTemp.Value)
-            Case Else
+                _ObjDayView.ItemFieldToolTip = Convert.ToInt32(nud.Value)
         End Select
     End Sub
 

@@ -54,9 +54,9 @@ Friend Class DesignerPanelDayViewAppearance
     Private Sub pbCtlBackColor_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pbCtlBackColor.Click, pbAllDayAppointmentBackColor.Click, pbShadowColor.Click, pbHighlightColor.Click, pbBorderDefaultColor.Click, pbBorderTodayColor.Click, pbAllDayBorderColor.Click, pbAppSelectedBorderColor.Click, pbAppDefaultBorderColor.Click
         ColorDialog1.Color = sender.BackColor
         If ColorDialog1.ShowDialog() = DialogResult.OK Then
-            Dim objCtrl As PictureBox = sender
-            objCtrl.BackColor = ColorDialog1.Color
-            Select Case objCtrl.Name
+            Dim pb As PictureBox = sender
+            pb.BackColor = ColorDialog1.Color
+            Select Case pb.Name
                 Case "pbCtlBackColor"
                     _ObjDayView.BackColor = pbCtlBackColor.BackColor
                 Case "pbAllDayAppointmentBackColor"
@@ -68,15 +68,15 @@ Friend Class DesignerPanelDayViewAppearance
                     _ObjDayView.HighlightColor = pbHighlightColor.BackColor
 
                 Case "pbBorderDefaultColor"
-                    _ObjDayView.BorderDefaultColor = objCtrl.BackColor
+                    _ObjDayView.BorderDefaultColor = pb.BackColor
                 Case "pbBorderTodayColor"
-                    _ObjDayView.BorderTodayColor = objCtrl.BackColor
+                    _ObjDayView.BorderTodayColor = pb.BackColor
                 Case "pbAllDayBorderColor"
-                    _ObjDayView.AllDayBorderColor = objCtrl.BackColor
+                    _ObjDayView.AllDayBorderColor = pb.BackColor
                 Case "pbAppSelectedBorderColor"
-                    _ObjDayView.AppSelectedBorderColor = objCtrl.BackColor
+                    _ObjDayView.AppSelectedBorderColor = pb.BackColor
                 Case "pbAppDefaultBorderColor"
-                    _ObjDayView.AppDefaultBorderColor = objCtrl.BackColor
+                    _ObjDayView.AppDefaultBorderColor = pb.BackColor
             End Select
         End If
     End Sub

@@ -14,8 +14,8 @@ Partial Friend Class DesignerPanelDayViewGeneral
         tbLicenceCode.Text = objDayView.LicenceCode
         tbLicenceName.Text = objDayView.LicenceName
         ' Both hour boxes allow only 0 to 23; a value outside that range throws.
-        nudVisibleHoursMin.Value = CInt(objDayView.VisibleHoursMin)
-        nudVisibleHoursMax.Value = CInt(objDayView.VisibleHoursMax)
+        nudVisibleHoursMin.Value = objDayView.VisibleHoursMin
+        nudVisibleHoursMax.Value = objDayView.VisibleHoursMax
     End Sub
 
     ''' <summary>

@@ -29,8 +29,8 @@ Friend Class DesignerPanelDayViewLunchBreakSettings
         ' On cancel, the swatch and the control keep their colour.
         If ColorDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
-            Dim pbLunchBreakColor As PictureBox = sender
-            pbLunchBreakColor.BackColor = ColorDialog1.Color
+            Dim pb As PictureBox = sender
+            pb.BackColor = ColorDialog1.Color
 
             _ObjDayView.LunchBreakColor = ColorDialog1.Color
 

@@ -34,8 +34,8 @@ Friend Class DesignerPanelDayViewMarkersSettings
     Private Sub pbMarkersTickColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbMarkersTickColor.Click
         ColorDialog1.Color = sender.BackColor
         If ColorDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            Dim obj As PictureBox = sender
-            obj.BackColor = ColorDialog1.Color
+            Dim pb As PictureBox = sender
+            pb.BackColor = ColorDialog1.Color
             _ObjDayView.MarkersTickColor = ColorDialog1.Color
         End If
     End Sub
@@ -43,8 +43,8 @@ Friend Class DesignerPanelDayViewMarkersSettings
     Private Sub pbMarkersHourColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbMarkersHourColor.Click
         ColorDialog1.Color = sender.BackColor
         If ColorDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            Dim obj As PictureBox = sender
-            obj.BackColor = ColorDialog1.Color
+            Dim pb As PictureBox = sender
+            pb.BackColor = ColorDialog1.Color
             _ObjDayView.MarkersHourColor = ColorDialog1.Color
         End If
     End Sub

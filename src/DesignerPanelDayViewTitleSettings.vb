@@ -3,7 +3,7 @@ Friend Class DesignerPanelDayViewTitleSettings
 
     Private _ObjDayView As DayView
 
-    Friend Sub LoadProperties(ByVal objDayView As Global.DayView.Net.DayView)
+    Friend Sub LoadProperties(ByVal objDayView As DayView)
         ' Assign the day view before setting any control, because each assignment below can raise
         ' a change handler that writes straight back to _ObjDayView.
         _ObjDayView = objDayView
@@ -61,7 +61,7 @@ Friend Class DesignerPanelDayViewTitleSettings
     ''' One handler serves all five colour boxes and matches each box by its Name, so renaming a box
     ''' in the designer means its colour is picked but never applied.
     ''' </summary>
-    Private Sub pbTitleBarBackColor_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pbTitleBarForeColor.Click, pbTitleDefaultColors2.Click, pbTitleDefaultColors1.Click, pbTitleTodayColors1.Click, pbTitleTodayColors2.Click
+    Private Sub pbTitleBarForeColor_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pbTitleBarForeColor.Click, pbTitleDefaultColors2.Click, pbTitleDefaultColors1.Click, pbTitleTodayColors1.Click, pbTitleTodayColors2.Click
         ' The dialog opens on the box's current colour; Cancel leaves both the box and the day
         ' view unchanged.
         ColorDialog1.Color = sender.BackColor

@@ -19,9 +19,9 @@ Class DesignerPanelDayViewWeekendSettings
 
         ' Cancelling leaves both the swatch and the control unchanged.
         If ColorDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-            Dim obj As PictureBox = sender
-            obj.BackColor = ColorDialog1.Color
-            _ObjDayView.WeekendDayColor = obj.BackColor
+            Dim pb As PictureBox = sender
+            pb.BackColor = ColorDialog1.Color
+            _ObjDayView.WeekendDayColor = pb.BackColor
         End If
     End Sub
 

@@ -22,7 +22,7 @@ Friend Partial Class DesignerPanelDayViewWorkdaySettings
 
     Private Sub pbWorkDayColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbWorkDayColor.Click
         ' sender is the clicked picture box, so the dialog opens on the current colour.
-        Me.ColorDialog1.Color = CType(sender.BackColor, Color)
+        Me.ColorDialog1.Color = sender.BackColor
         If Me.ColorDialog1.ShowDialog = DialogResult.OK Then
             Dim pb As PictureBox = CType(sender, PictureBox)
             pb.BackColor = Me.ColorDialog1.Color

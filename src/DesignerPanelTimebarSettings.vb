@@ -88,17 +88,17 @@ Friend Class DesignerPanelTimebarSettings
         ' The dialog opens on the swatch's current colour.
         ColorDialog1.Color = sender.BackColor
         If ColorDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            Dim ObjPb As PictureBox = sender
-            ObjPb.BackColor = ColorDialog1.Color
-            Select Case ObjPb.Name
+            Dim pb As PictureBox = sender
+            pb.BackColor = ColorDialog1.Color
+            Select Case pb.Name
                 Case "pbTimeBar0030Color"
-                    _ObjDayView.TimeBar0030Color = ObjPb.BackColor
+                    _ObjDayView.TimeBar0030Color = pb.BackColor
                 Case "pbTimeBarBackColor"
-                    _ObjDayView.TimeBarBackColor = ObjPb.BackColor
+                    _ObjDayView.TimeBarBackColor = pb.BackColor
                 Case "pbTimeBarHourColor"
-                    _ObjDayView.TimeBarHourColor = ObjPb.BackColor
+                    _ObjDayView.TimeBarHourColor = pb.BackColor
                 Case "pbTimeBarBorderColor"
-                    _ObjDayView.TimeBarBorderColor = ObjPb.BackColor
+                    _ObjDayView.TimeBarBorderColor = pb.BackColor
             End Select
         End If
     End Sub

@@ -9,16 +9,16 @@ Public Class TestControlDesigner
     Inherits ControlDesigner
 
     Protected Overrides Sub OnContextMenu(ByVal x As Integer, ByVal y As Integer)
-        Dim ms As IMenuCommandService
-        ms = GetService(GetType(IMenuCommandService))
+        Dim menuService As IMenuCommandService
+        menuService = GetService(GetType(IMenuCommandService))
 
-        If Not ms Is Nothing Then
+        If Not menuService Is Nothing Then
 
 
             Dim fAlreadyAdded As Boolean = False
             Dim verb As DesignerVerb
 
-            For Each verb In ms.Verbs
+            For Each verb In menuService.Verbs
                 ' Use the Text property not the CommandID to find 
                 ' the CommandID could vary based on what other "packages" 
                 ' may be installed.
@@ -29,10 +29,7 @@ Public Class TestControlDesigner
             ' Adding the verb only when no verb with this text exists keeps repeated
             ' right-clicks from stacking duplicate entries in the menu.
             If Not fAlreadyAdded Then
-                Dim customClick As New EventHandler(AddressOf OnCustomMenuItemClicked)
-                Dim verb2 As New DesignerVerb("DayView Designer", customClick)
-
-                ms.AddVerb(verb2)
+                menuService.AddVerb(New DesignerVerb("DayView Designer", AddressOf OnCustomMenuItemClicked))
             End If
 
             MyBase.OnContextMenu(x, y)
