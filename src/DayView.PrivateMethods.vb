@@ -178,42 +178,42 @@ Partial Public Class DayView
     End Sub
 
     Private Sub RefreshAppointmentsBar()
-        Dim gMinsCount As Integer
-        Dim gHeightCount As Integer
+        Dim gSlotCount As Integer
+        Dim gSlotHeight As Integer
 
         Select Case MarkersTick
             Case MarkerTimeSnapSize.ap1Minute
-                gMinsCount = Me.VisibleHoursCount * 60
+                gSlotCount = Me.VisibleHoursCount * 60
                 ' Slot height is truncated, so the grid can be shorter than VisibleHoursCount *
                 ' HourHeightReal. Example: HourHeightReal 50 with 15-minute markers gives 12 px
                 ' slots, so 48 px per hour.
-                gHeightCount = CInt(Math.Truncate(HourHeightReal / 60))
+                gSlotHeight = CInt(Math.Truncate(HourHeightReal / 60))
             Case MarkerTimeSnapSize.ap5Minutes
-                gMinsCount = Me.VisibleHoursCount * 12
-                gHeightCount = CInt(Math.Truncate(HourHeightReal / 12))
+                gSlotCount = Me.VisibleHoursCount * 12
+                gSlotHeight = CInt(Math.Truncate(HourHeightReal / 12))
             Case MarkerTimeSnapSize.ap10Minutes
-                gMinsCount = Me.VisibleHoursCount * 6
-                gHeightCount = CInt(Math.Truncate(HourHeightReal / 6))
+                gSlotCount = Me.VisibleHoursCount * 6
+                gSlotHeight = CInt(Math.Truncate(HourHeightReal / 6))
             Case MarkerTimeSnapSize.ap15Minutes
-                gMinsCount = Me.VisibleHoursCount * 4
-                gHeightCount = CInt(Math.Truncate(HourHeightReal / 4))
+                gSlotCount = Me.VisibleHoursCount * 4
+                gSlotHeight = CInt(Math.Truncate(HourHeightReal / 4))
             Case MarkerTimeSnapSize.ap30Minutes
-                gMinsCount = Me.VisibleHoursCount * 2
-                gHeightCount = CInt(Math.Truncate(HourHeightReal / 2))
+                gSlotCount = Me.VisibleHoursCount * 2
+                gSlotHeight = CInt(Math.Truncate(HourHeightReal / 2))
             Case MarkerTimeSnapSize.ap60Minutes
-                gMinsCount = Me.VisibleHoursCount
-                gHeightCount = HourHeightReal
+                gSlotCount = Me.VisibleHoursCount
+                gSlotHeight = HourHeightReal
         End Select
 
         ' When slots would be under 1 px, or MarkersTick matched no case, 30-minute slots are used
         ' instead. Example: HourHeightReal 40 with 1-minute markers gives 0 px, so it falls back
         ' to 20 px per 30 minutes.
-        If gHeightCount < 1 Then
-            gMinsCount = Me.VisibleHoursCount * 2
-            gHeightCount = CInt(Math.Truncate(HourHeightReal / 2))
+        If gSlotHeight < 1 Then
+            gSlotCount = Me.VisibleHoursCount * 2
+            gSlotHeight = CInt(Math.Truncate(HourHeightReal / 2))
         End If
 
-        Me.DayViewPanel1.Height = gMinsCount * gHeightCount
+        Me.DayViewPanel1.Height = gSlotCount * gSlotHeight
         Me.panScrollBar.Height = Me.DayViewPanel1.Height
 
         ' The panel is given this control before painting so it can read the day's settings.

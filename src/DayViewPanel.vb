@@ -1221,25 +1221,25 @@ Friend Class DayViewPanel
                     ' Looks at what the next line would hold: the carried word, the rest of this
                     ' source line, or the next source line. If that line will not fit, this one is
                     ' drawn with an ellipsis to show the text is cut.
-                    Dim fltNextLineHeight As Integer = 0
+                    Dim iNextLineHeight As Integer = 0
                     If newWord <> "" Then
                         fltItemTitleWidth = g.MeasureString(newWord, objFont)
-                        fltNextLineHeight = CInt(fltItemTitleWidth.Height)
+                        iNextLineHeight = CInt(fltItemTitleWidth.Height)
                     ElseIf sRest <> "" Then
                         fltItemTitleWidth = g.MeasureString(sRest, objFont)
-                        fltNextLineHeight = CInt(fltItemTitleWidth.Height)
+                        iNextLineHeight = CInt(fltItemTitleWidth.Height)
                     ElseIf i < sSource.Split(CType(vbCrLf, Char)).Length - 1 Then
                         fltItemTitleWidth = g.MeasureString(sSource.Split(CType(vbCrLf, Char))(i + 1), objFont)
-                        fltNextLineHeight = CInt(fltItemTitleWidth.Height)
+                        iNextLineHeight = CInt(fltItemTitleWidth.Height)
                     End If
 
-                    Dim add_ellipsis As Boolean = False
-                    If iTopShift + fltItemTitleWidth.Height + fltNextLineHeight > drawRect.Height Then
-                        add_ellipsis = True
+                    Dim bNeedToAddEllipsis As Boolean = False
+                    If iTopShift + fltItemTitleWidth.Height + iNextLineHeight > drawRect.Height Then
+                        bNeedToAddEllipsis = True
                     End If
 
                     'Draw string line
-                    DrawTextLine(g, sLine, objFont, objBrush, drawRect, iTopShift, add_ellipsis)
+                    DrawTextLine(g, sLine, objFont, objBrush, drawRect, iTopShift, bNeedToAddEllipsis)
                 End If
 
                 sLine = newWord
@@ -1873,9 +1873,9 @@ Friend Class DayViewPanel
                 Dim isNeedToCheckTimeSnap As Boolean = True
                 If objAppointment.ItemIsAllDayApp = True Then
                     'Code for drag Aplications from AllDay Bar
-                    Dim iTempTopForAllDayApp As Integer = iTopPosition
+                    Dim iNewTop As Integer = iTopPosition
                     Dim startTime, endTime As Date
-                    startTime = RecalcTimeByPosition(iTempTopForAllDayApp, objAppointment.ItemStartTime)
+                    startTime = RecalcTimeByPosition(iNewTop, objAppointment.ItemStartTime)
                     Dim iTicks As Long = objAppointment.ItemEndTime.Ticks - objAppointment.ItemStartTime.Ticks
                     endTime = startTime.AddTicks(iTicks)
                     If objDayView.IsNeedToSnapWhileDragging = True Then
@@ -1920,9 +1920,9 @@ Friend Class DayViewPanel
                         objDayView.AddItem(objAppointment)
 
                         iTimeSnap = 0
-                        Dim iTempTopForAllDayApp As Integer = iTopPosition
+                        Dim iNewTop As Integer = iTopPosition
                         Dim startTime, endTime As Date
-                        startTime = RecalcTimeByPosition(iTempTopForAllDayApp, objAppointment.ItemStartTime)
+                        startTime = RecalcTimeByPosition(iNewTop, objAppointment.ItemStartTime)
                         ' Duration comes from the time of day of the temporary times.
                         Dim iTicks As Long = objAppointment.TemporaryEndTime.TimeOfDay.Ticks - objAppointment.TemporaryStartTime.TimeOfDay.Ticks
                         endTime = startTime.AddTicks(iTicks)
@@ -1961,10 +1961,10 @@ Friend Class DayViewPanel
 
                     ' Subtracts the grab offset so the appointment keeps its place under the
                     ' pointer.
-                    Dim iTempTopForAllDayApp As Integer = iTopPosition - Utils.iMouseY
+                    Dim iNewTop As Integer = iTopPosition - Utils.iMouseY
                     Dim startTime, endTime As Date
-                    startTime = RecalcTimeByPosition(iTempTopForAllDayApp, objAppointment.ItemStartTime)
-                    endTime = RecalcTimeByPosition(iTempTopForAllDayApp + objAppointment.Height, objAppointment.ItemEndTime)
+                    startTime = RecalcTimeByPosition(iNewTop, objAppointment.ItemStartTime)
+                    endTime = RecalcTimeByPosition(iNewTop + objAppointment.Height, objAppointment.ItemEndTime)
 
                     ' Moves on a passed snap boundary, when snapping is off, or when no temporary
                     ' times exist yet.

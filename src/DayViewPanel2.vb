@@ -52,17 +52,8 @@ Partial Friend Class DayViewPanel2
     Public Sub ExtPaint()
         ' Repaints right away through OnPaint, without waiting for invalidation. The clip
         ' rectangle covers the whole panel.
-        Dim pe As PaintEventArgs
-        Dim gr As Graphics
-        Dim rec As Rectangle
-
-        gr = Graphics.FromHwnd(Me.Handle)
-        rec = New Rectangle(0, _
-            0, _
-            Me.Width, Me.Height)
-        pe = New PaintEventArgs(gr, rec)
-
-        OnPaint(pe)
+        Dim gr As Graphics = Graphics.FromHwnd(Me.Handle)
+        OnPaint(New PaintEventArgs(gr, New Rectangle(0, 0, Me.Width, Me.Height)))
         gr.Dispose()
     End Sub
 
@@ -628,23 +619,23 @@ Partial Friend Class DayViewPanel2
                     ' Looks one line ahead, at the carried word, the unread rest or the next
                     ' paragraph, to decide whether this is the last line that fits and so must
                     ' end with "...".
-                    Dim iFirstLineHeight As Integer = 0
+                    Dim iNextLineHeight As Integer = 0
                     If newWord <> "" Then
                         objStringSize = g.MeasureString(newWord, objFont)
 
-                        iFirstLineHeight = CInt(objStringSize.Height)
+                        iNextLineHeight = CInt(objStringSize.Height)
                     ElseIf sRest <> "" Then
                         objStringSize = g.MeasureString(sRest, objFont)
 
-                        iFirstLineHeight = CInt(objStringSize.Height)
+                        iNextLineHeight = CInt(objStringSize.Height)
                     ElseIf i < sLines.Length - 1 Then
                         objStringSize = g.MeasureString(CStr(sLines(i + 1)), objFont)
 
-                        iFirstLineHeight = CInt(objStringSize.Height)
+                        iNextLineHeight = CInt(objStringSize.Height)
                     End If
 
                     Dim bNeedToAddEllipsis As Boolean = False
-                    If iTopShift + objStringSize.Height + iFirstLineHeight > drawRect.Height Then
+                    If iTopShift + objStringSize.Height + iNextLineHeight > drawRect.Height Then
                         bNeedToAddEllipsis = True
                     End If
                     DrawTextLine(g, sLine, objFont, objBrush, drawRect, iTopShift, bNeedToAddEllipsis)
@@ -704,12 +695,12 @@ Partial Friend Class DayViewPanel2
                     ' The icon is scaled to the height of the title text and keeps its aspect
                     ' ratio. For example, a 32x32 image with a 16-pixel title gives div 2 and
                     ' draws at 16x16.
-                    Dim iImageDiv As Double = objImage.Height / objTitleSize.Height
-                    If iImageDiv > 0 Then
+                    Dim dblImageDiv As Double = objImage.Height / objTitleSize.Height
+                    If dblImageDiv > 0 Then
                         Dim drawTitleImageRect As New Rectangle( _
                              drawRect.X + 2, _
                              drawRect.Y + 2, _
-                             Math.Truncate(objImage.Width / iImageDiv), _
+                             Math.Truncate(objImage.Width / dblImageDiv), _
                              objTitleSize.Height)
 
                         ' The stored icon bounds are used by OnMouseClick to raise the icon
@@ -717,7 +708,7 @@ Partial Friend Class DayViewPanel2
                         objAppointment.IconLeft = drawRect.X + 2
                         objAppointment.IconTop = drawRect.Y + 2
                         objAppointment.IconHeight = objTitleSize.Height
-                        objAppointment.IconWidth = Math.Truncate(objImage.Width / iImageDiv)
+                        objAppointment.IconWidth = Math.Truncate(objImage.Width / dblImageDiv)
 
                         g.DrawImage(objImage, drawTitleImageRect)
 
