@@ -116,7 +116,7 @@ Partial Public Class DayView
 	''' </summary>
 	Private Sub SetControlTheme()
 
-		If Convert.ToInt16(dvtControlTheme) > 0 And bIsLoading = False Then
+		If dvtControlTheme > dvTheme.None And bIsLoading = False Then
 			colAllDayAppointmentBackColor = arrAllDayAppointmentBackColor(Convert.ToInt16(dvtControlTheme) - 1)
 			colAllDayBorderColor = arrAllDayBorderColor(Convert.ToInt16(dvtControlTheme) - 1)
 			dvbsAllDayBorderStyle = arrAllDayBorderStyle(Convert.ToInt16(dvtControlTheme) - 1)
@@ -148,7 +148,7 @@ Partial Public Class DayView
 	''' </summary>
 	Private Sub SetAppTheme()
 
-		If Convert.ToInt16(dvtAppTheme) > 0 And bIsLoading = False Then
+		If dvtAppTheme > dvTheme.None And bIsLoading = False Then
 			colAppAllDayBackColor = arrAppDefaultAllDayBackColor(Convert.ToInt16(dvtAppTheme) - 1)
 			colAppAllDayBackColor2 = arrAppDefaultAllDayBackColor2(Convert.ToInt16(dvtAppTheme) - 1)
 			colAppAllDayForeColor = arrAppDefaultAllDayForeColor(Convert.ToInt16(dvtAppTheme) - 1)
@@ -173,7 +173,7 @@ Partial Public Class DayView
 	''' </summary>
 	Private Sub SetTitleTheme()
 
-		If Convert.ToInt16(dvtTitleTheme) > 0 And bIsLoading = False Then
+		If dvtTitleTheme > dvTheme.None And bIsLoading = False Then
 			colTitleBarForeColor = arrTitleBarForeColor(Convert.ToInt16(dvtTitleTheme) - 1)
             dvtbsTitleBorderStyle = arrTitleBorderStyle(Convert.ToInt16(dvtTitleTheme) - 1)
 			bTitleVisible = arrTitleVisible(Convert.ToInt16(dvtTitleTheme) - 1)
@@ -196,7 +196,7 @@ Partial Public Class DayView
     ''' while a theme is in use.
     ''' </summary>
     Private Sub SetTimebarTheme()
-		If Convert.ToInt16(dvtTimebarTheme) > 0 And bIsLoading = False Then
+		If dvtTimebarTheme > dvTheme.None And bIsLoading = False Then
 			colTimeBar0030Color = arrTimeBar0030Color(Convert.ToInt16(dvtTimebarTheme) - 1)
 			bTimeBar00LinesVisible = arrTimeBar00LinesVisible(Convert.ToInt16(dvtTimebarTheme) - 1)
 			bTimeBar00sVisible = arrTimeBar00sVisible(Convert.ToInt16(dvtTimebarTheme) - 1)
