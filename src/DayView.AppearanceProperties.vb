@@ -225,7 +225,7 @@ Partial Public Class DayView
     <Description("Returns or sets the minimum hour that can be viewed"), Category("DayView.General"), Cloneable(True)> _
     Public Property VisibleHoursMin() As Short
         Get
-            Return dVisibleHoursMin
+            Return iVisibleHoursMin
         End Get
         Set(ByVal Value As Short)
             ' Only the lower bound is clamped here. Raising the minimum above the maximum
@@ -233,9 +233,9 @@ Partial Public Class DayView
             If Value < 0 Then
                 Value = 0
             End If
-            dVisibleHoursMin = Value
-            If dVisibleHoursMin > dVisibleHoursMax Then
-                dVisibleHoursMax = dVisibleHoursMin
+            iVisibleHoursMin = Value
+            If iVisibleHoursMin > iVisibleHoursMax Then
+                iVisibleHoursMax = iVisibleHoursMin
             End If
             ' The resize handler is called directly with no sender or event args, so it must
             ' not depend on them. This call is outside any Try, so layout errors reach the
@@ -250,7 +250,7 @@ Partial Public Class DayView
     <Description("Returns or sets the maximum hour that can be viewed"), Category("DayView.General"), Cloneable(True)> _
     Public Property VisibleHoursMax() As Short
         Get
-            Return dVisibleHoursMax
+            Return iVisibleHoursMax
         End Get
         Set(ByVal Value As Short)
             ' The maximum is clamped to 0..23. Lowering it below the minimum drags the minimum
@@ -261,9 +261,9 @@ Partial Public Class DayView
             If Value > 23 Then
                 Value = 23
             End If
-            dVisibleHoursMax = Value
-            If dVisibleHoursMin > dVisibleHoursMax Then
-                dVisibleHoursMin = dVisibleHoursMax
+            iVisibleHoursMax = Value
+            If iVisibleHoursMin > iVisibleHoursMax Then
+                iVisibleHoursMin = iVisibleHoursMax
             End If
             ' Same direct resize call as VisibleHoursMin, with Nothing arguments and no Try
             ' around it.

@@ -501,13 +501,12 @@ Partial Public Class DayView
 
             Try
                 If bHourAutoSize Then
-                    ' Despite its name, tmpHourHeight holds a count of whole hours, not a height.
-                    ' It is the number of hours that fit in DayViewHeight at the current
-                    ' HourHeightReal. With DayViewHeight 500 and HourHeightReal 40 that is
+                    ' tmpHourCount is the number of whole hours that fit in DayViewHeight at the
+                    ' current HourHeightReal. With DayViewHeight 500 and HourHeightReal 40 that is
                     ' Truncate(12.5) = 12.
-                    Dim tmpHourHeight As Integer
-                    ' Get a rough hour height.
-                    tmpHourHeight = Math.Truncate(DayViewHeight / HourHeightReal)
+                    Dim tmpHourCount As Integer
+                    ' Get a rough hour count.
+                    tmpHourCount = Math.Truncate(DayViewHeight / HourHeightReal)
 
                     ' The count is capped at VisibleHoursCount, and DayViewHeight is then split
                     ' evenly over that count. With 12 hours fitting and VisibleHoursCount 10, the
@@ -515,19 +514,19 @@ Partial Public Class DayView
                     ' visible hours stretch to fill the height. If not even one hour fits, the
                     ' count is 0 and the division cannot produce a usable Integer. The Catch then
                     ' reports that through RaiseErrorEvent, and iHourHeight keeps its old value.
-                    If tmpHourHeight > VisibleHoursCount Then ' If greater than the maximum number of visible hours.
-                        tmpHourHeight = VisibleHoursCount
+                    If tmpHourCount > VisibleHoursCount Then ' If greater than the maximum number of visible hours.
+                        tmpHourCount = VisibleHoursCount
                     End If
 
                     ' Set the new hour height to a whole number.
-                    iHourHeight = Math.Truncate(DayViewHeight / tmpHourHeight)
+                    iHourHeight = Math.Truncate(DayViewHeight / tmpHourCount)
 
                     ' The all-day bar takes whatever height is left after the title panel and the
                     ' hour rows. With Height 600, a 30 pixel title, 10 hours and HourHeightReal
                     ' 40, DayViewPanel2 gets 600 - 30 - 400 = 170 pixels. HourHeightReal is read
                     ' here after iHourHeight has already been reassigned above.
                     If bAllDayVisible Then
-                        DayViewPanel2.Height = Height - panTitle.Height - (tmpHourHeight * HourHeightReal)
+                        DayViewPanel2.Height = Height - panTitle.Height - (tmpHourCount * HourHeightReal)
                     End If
                 End If
             Catch ex As Exception

@@ -168,8 +168,8 @@ Partial Public Class DayView
         ' General
         dDayViewDate = Date.Today
         sDayViewTitle = ""
-        dVisibleHoursMin = 0
-        dVisibleHoursMax = 23
+        iVisibleHoursMin = 0
+        iVisibleHoursMax = 23
         bCheckDate = True
         iMaxAppointments = 100
         iSelectItem = -1
@@ -498,11 +498,8 @@ Partial Public Class DayView
     Private colWeekendDayColor As System.Drawing.Color
     Private bWeekendDayVisible As Boolean
     Private dvtsTimeFormat As dvTimeSystem
-    ''' <summary>
-    ''' Short, so the value range is -32768 to 32767 despite the date-style prefix.
-    ''' </summary>
-    Private dVisibleHoursMin As Short
-    Private dVisibleHoursMax As Short
+    Private iVisibleHoursMin As Short
+    Private iVisibleHoursMax As Short
     Private colShadowColor As System.Drawing.Color
     Private colTitleDefaultColor1 As System.Drawing.Color
     Private colTitleDefaultColor2 As System.Drawing.Color

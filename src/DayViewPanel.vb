@@ -545,8 +545,8 @@ Friend Class DayViewPanel
                                 ' cut at the day end keeps square lower corners.
                                 FillRoundRect(g, back30ShadowBrush, objAppRectBack30shadow.X, objAppRectBack30shadow.Y, objAppRectBack30shadow.Width, objAppRectBack30shadow.Height, 5, checkHeight)
 
-                                Dim iColor1 As Color = obj.ItemBackColor
-                                Dim iColor2 As Color = obj.ItemBackColor2
+                                Dim AppointmentBackColor1 As Color = obj.ItemBackColor
+                                Dim AppointmentBackColor2 As Color = obj.ItemBackColor2
                                 penItemBorder.Width = 1
                                 penItemBorder.Color = obj.ItemBorderColor
 
@@ -554,8 +554,8 @@ Friend Class DayViewPanel
 
                                     If objDayView.IsUseSelectedColors Then
                                         'Selected appointment 
-                                        iColor1 = obj.ItemSelectedBackColor
-                                        iColor2 = obj.ItemSelectedBackColor2
+                                        AppointmentBackColor1 = obj.ItemSelectedBackColor
+                                        AppointmentBackColor2 = obj.ItemSelectedBackColor2
                                     End If
 
                                     penItemBorder.Width = 2
@@ -570,7 +570,7 @@ Friend Class DayViewPanel
                                     End If
                                 End If
 
-                                Dim backBrush As LinearGradientBrush = New LinearGradientBrush(objAppRect, iColor1, iColor2, LinearGradientMode.Vertical)
+                                Dim backBrush As LinearGradientBrush = New LinearGradientBrush(objAppRect, AppointmentBackColor1, AppointmentBackColor2, LinearGradientMode.Vertical)
 
                                 FillRoundRect(g, backBrush, objAppRect.X, objAppRect.Y, objAppRect.Width, objAppRect.Height, 5, checkHeight)
 
@@ -593,10 +593,10 @@ Friend Class DayViewPanel
 
                                 ' A moving appointment is drawn with a translucent fill (alpha
                                 ' 200) and ignores the selected colours.
-                                Dim iColor1 As Color = Color.FromArgb(200, obj.ItemBackColor.R, obj.ItemBackColor.G, obj.ItemBackColor.B)
-                                Dim iColor2 As Color = Color.FromArgb(200, obj.ItemBackColor2.R, obj.ItemBackColor2.G, obj.ItemBackColor2.B)
+                                Dim cMovingItemBackColor1 As Color = Color.FromArgb(200, obj.ItemBackColor.R, obj.ItemBackColor.G, obj.ItemBackColor.B)
+                                Dim cMovingItemBackColor2 As Color = Color.FromArgb(200, obj.ItemBackColor2.R, obj.ItemBackColor2.G, obj.ItemBackColor2.B)
 
-                                Dim backBrush As LinearGradientBrush = New LinearGradientBrush(objAppRect, iColor1, iColor2, LinearGradientMode.Vertical)
+                                Dim backBrush As LinearGradientBrush = New LinearGradientBrush(objAppRect, cMovingItemBackColor1, cMovingItemBackColor2, LinearGradientMode.Vertical)
                                 FillRoundRect(g, backBrush, objAppRect.X, objAppRect.Y, objAppRect.Width, objAppRect.Height, 5, checkHeight)
                                 backBrush.Dispose()
 
@@ -1122,13 +1122,13 @@ Friend Class DayViewPanel
     Private Sub DrawTextLine(ByVal g As Graphics, ByVal s As String, ByVal objFont As Font, ByVal objBrush As Brush, ByVal drawRect As Rectangle, ByRef iTopShift As Integer, Optional ByVal isNeedToAddEllipsis As Boolean = False)
         ' With an ellipsis requested, even an empty string is drawn as "...".
         If Not s = "" Or isNeedToAddEllipsis Then
-            Dim fltItemTitleWidth As SizeF = g.MeasureString(s + IIf(isNeedToAddEllipsis, "...", ""), objFont)
+            Dim objStringSize As SizeF = g.MeasureString(s + IIf(isNeedToAddEllipsis, "...", ""), objFont)
             Dim cutString As Boolean = False
             ' Drops the last character until the text plus "..." fits. The first measure includes
             ' "..." only when one was requested.
-            While fltItemTitleWidth.Width > drawRect.Width And Not s = ""
+            While objStringSize.Width > drawRect.Width And Not s = ""
                 s = s.Substring(0, s.Length - 1)
-                fltItemTitleWidth = g.MeasureString(s & "...", objFont)
+                objStringSize = g.MeasureString(s & "...", objFont)
                 cutString = True
             End While
 
@@ -1143,7 +1143,7 @@ Friend Class DayViewPanel
 
                 ' iTopShift is ByRef. The caller's next line starts below the height measured
                 ' last.
-                iTopShift = CInt(iTopShift + fltItemTitleWidth.Height)
+                iTopShift = CInt(iTopShift + objStringSize.Height)
             End If
         End If
     End Sub
@@ -1208,10 +1208,10 @@ Friend Class DayViewPanel
 
                 End While
 
-                Dim fltItemTitleWidth As SizeF = g.MeasureString(sLine, objFont)
+                Dim objStringSize As SizeF = g.MeasureString(sLine, objFont)
 
                 ' Stops all further lines once the current one would pass the bottom of the area.
-                If iTopShift + fltItemTitleWidth.Height > drawRect.Height Then
+                If iTopShift + objStringSize.Height > drawRect.Height Then
 
 
                     'Come to end
@@ -1223,18 +1223,18 @@ Friend Class DayViewPanel
                     ' drawn with an ellipsis to show the text is cut.
                     Dim iNextLineHeight As Integer = 0
                     If newWord <> "" Then
-                        fltItemTitleWidth = g.MeasureString(newWord, objFont)
-                        iNextLineHeight = CInt(fltItemTitleWidth.Height)
+                        objStringSize = g.MeasureString(newWord, objFont)
+                        iNextLineHeight = CInt(objStringSize.Height)
                     ElseIf sRest <> "" Then
-                        fltItemTitleWidth = g.MeasureString(sRest, objFont)
-                        iNextLineHeight = CInt(fltItemTitleWidth.Height)
+                        objStringSize = g.MeasureString(sRest, objFont)
+                        iNextLineHeight = CInt(objStringSize.Height)
                     ElseIf i < sSource.Split(CType(vbCrLf, Char)).Length - 1 Then
-                        fltItemTitleWidth = g.MeasureString(sSource.Split(CType(vbCrLf, Char))(i + 1), objFont)
-                        iNextLineHeight = CInt(fltItemTitleWidth.Height)
+                        objStringSize = g.MeasureString(sSource.Split(CType(vbCrLf, Char))(i + 1), objFont)
+                        iNextLineHeight = CInt(objStringSize.Height)
                     End If
 
                     Dim bNeedToAddEllipsis As Boolean = False
-                    If iTopShift + fltItemTitleWidth.Height + iNextLineHeight > drawRect.Height Then
+                    If iTopShift + objStringSize.Height + iNextLineHeight > drawRect.Height Then
                         bNeedToAddEllipsis = True
                     End If
 
@@ -1286,18 +1286,18 @@ Friend Class DayViewPanel
 
 
             If Not img Is Nothing Then
-                Dim fltItemTitleHeight As SizeF = g.MeasureString(sTitle, objDayView.ItemTitleFont)
+                Dim objTitleSize As SizeF = g.MeasureString(sTitle, objDayView.ItemTitleFont)
                 ' Scales the icon to the title line height, keeping its aspect. A 32 × 32 icon
                 ' with a 16 px title becomes 16 × 16.
-                Dim dblWHeight As Double = img.Height / fltItemTitleHeight.Height
+                Dim dblWHeight As Double = img.Height / objTitleSize.Height
 
                 If dblWHeight > 0 Then
-                    Dim recImg As Rectangle = New Rectangle(drawRect.X + 2, drawRect.Y + 2, CInt(Truncate(img.Width / dblWHeight)), CInt(fltItemTitleHeight.Height))
+                    Dim recImg As Rectangle = New Rectangle(drawRect.X + 2, drawRect.Y + 2, CInt(Truncate(img.Width / dblWHeight)), CInt(objTitleSize.Height))
 
                     ' Stored icon bounds are what the click handler tests for an icon click.
                     objAppointment.IconLeft = drawRect.X + 2
                     objAppointment.IconTop = drawRect.Y + 2
-                    objAppointment.IconHeight = CInt(fltItemTitleHeight.Height)
+                    objAppointment.IconHeight = CInt(objTitleSize.Height)
                     objAppointment.IconWidth = CInt(Truncate(img.Width / dblWHeight))
 
                     g.DrawImage(img, recImg)
