@@ -31,21 +31,21 @@ Friend Class DesignerPanelDayViewMarkersSettings
         _ObjDayView.MarkersVisible = chkMarkersVisible.Checked
     End Sub
 
-    Private Sub pbMarkersTickColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbMarkersTickColor.Click
+    ''' <summary>
+    ''' One handler for both swatches. It picks the property by the swatch's Name, as the sibling
+    ''' pages with several swatches do.
+    ''' </summary>
+    Private Sub pbMarkersTickColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbMarkersTickColor.Click, pbMarkersHourColor.Click
         ColorDialog1.Color = sender.BackColor
         If ColorDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Dim pb As PictureBox = sender
             pb.BackColor = ColorDialog1.Color
-            _ObjDayView.MarkersTickColor = ColorDialog1.Color
-        End If
-    End Sub
-
-    Private Sub pbMarkersHourColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbMarkersHourColor.Click
-        ColorDialog1.Color = sender.BackColor
-        If ColorDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            Dim pb As PictureBox = sender
-            pb.BackColor = ColorDialog1.Color
-            _ObjDayView.MarkersHourColor = ColorDialog1.Color
+            Select Case pb.Name
+                Case "pbMarkersTickColor"
+                    _ObjDayView.MarkersTickColor = pb.BackColor
+                Case "pbMarkersHourColor"
+                    _ObjDayView.MarkersHourColor = pb.BackColor
+            End Select
         End If
     End Sub
 
